@@ -70,6 +70,7 @@ Public Class ConstructionCahier
         provider = INI.ChargeOption(fFicIni, "[BASE]", "Provider")
         MotDePasse = INI.ChargeOption(fFicIni, "[BASE]", "MotDePasse")
         RepImage = INI.ChargeOption(fFicIni, "[COM]", "RepertoireImage")
+        RepBD = INI.ChargeOption(fFicIni, "[COM]", "Repertoire")
         Titre = Nothing
         STitre1 = Nothing
         Stitre2 = Nothing

@@ -8,7 +8,7 @@ Public Class Form1
     Dim fFicLog As String = "C:\Casoar\log.txt"
     Dim Journal As New Lg
 
-    Private Sub OptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OptionsToolStripMenuItem.Click
+    Private Sub OptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OptionsToolStripMenuItem.Click, OpionsToolStripMenuItem.Click
 
         Config.ShowDialog()
 

@@ -5,7 +5,7 @@ Imports System.Windows.Forms.Form
 Partial Public Class Parametres
     Inherits System.Windows.Forms.Form
 
-    Dim TX As textes
+    Dim TX As New textes
     Dim IDEcole As Long
 
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog

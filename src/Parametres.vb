@@ -55,19 +55,19 @@ Partial Public Class Parametres
     Friend WithEvents Label31 As System.Windows.Forms.Label
     Friend WithEvents Label32 As System.Windows.Forms.Label
 
-    Private SGBD As BD
-    Private INI As FichierIni
-    Private LG As Lg
+    Private SGBD As New BD
+    Private INI As New FichierIni
+    Private LG As New Lg
 
-    Private fFicIni As String
-    Private fFicLog As String
+    Private fFicIni As String = "C:\Casoar\Casoar.ini"
+    Private fFicLog As String = "C:\Casoar\log.txt"
 
     Private source As String
     Private provider As String
     Private MotDePasse As String
     Private RepImage As String
 
-    Private Sub Parametres_Load(Sender As Object, e As EventArgs)
+    Private Sub Parametres_Load(Sender As Object, e As EventArgs) Handles MyBase.Load
         ' init must run first. It reads source, provider, MotDePasse and RepImage from the INI
         ' file, and every later loader needs them to open the database.
         init()
