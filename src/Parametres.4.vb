@@ -552,7 +552,7 @@ EcritBD:
 
                 ' The file is deleted before the row. If Kill fails, the catch skips the DELETE
                 ' and the row is kept, pointing at its old path.
-                Kill(TextBox14.Text)
+                Kill(TextBox14.Text.Replace("\", "/"))
 
                 MessageBox.Show("Image du document supprimée correctement", "", MessageBoxButtons.OK)
                 LG.EcrireLog(fFicLog, "Fichier supprimé")

@@ -424,9 +424,9 @@ Partial Public Class Parametres
                         ' is saved as RepImage\42.jpg, and TextBox2 then holds that path.
                         ch = System.IO.Path.GetExtension(TextBox2.Text)
 
-                        ' When the picture is already RepImage\<ComboBox5 text><extension>,
-                        ' nothing is deleted or copied and TextBox2 keeps that path.
-                        If TextBox2.Text = RepImage + "\" + ComboBox5.Text + ch Then Continue While
+                        ' When the picture is already RepImage\<ID><extension>, nothing is
+                        ' deleted or copied and TextBox2 keeps that path.
+                        If TextBox2.Text = RepImage & "\" & n & ch Then Continue While
                         ' An earlier picture with the same id and extension is removed before the
                         ' new one is saved under that name. A picture with another extension
                         ' stays.
@@ -567,7 +567,7 @@ Partial Public Class Parametres
                     MessageBox.Show("Observable supprimé correctement", "", MessageBoxButtons.OK)
                     LG.EcrireLog(fFicLog, "libération du  fait")
 
-                    Kill(TextBox2.Text)
+                    Kill(TextBox2.Text.Replace("\", "/"))
                     MessageBox.Show("Image de l'observable supprimée correctement", "", MessageBoxButtons.OK)
                     LG.EcrireLog(fFicLog, "Fichier supprimé")
 
