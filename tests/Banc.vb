@@ -120,3 +120,55 @@ Public Class Dialogues
         Minuteur.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' An xdg-open of the test's own, first on the PATH, which writes the file it is handed into
+''' C:/Casoar/ouvert.txt.
+''' </summary>
+Public Class Ouvreur
+    Public Shared Sub Installe()
+        Dim dossier As String = Path.GetFullPath("bin")
+        Directory.CreateDirectory(dossier)
+        File.WriteAllText(Path.Combine(dossier, "xdg-open"), "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > """ & Path.GetFullPath("ouvert.txt") & """" & vbLf)
+        Shell("chmod +x """ & Path.Combine(dossier, "xdg-open") & """", AppWinStyle.Hide, True)
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(dossier) Then
+            Environment.SetEnvironmentVariable("PATH", dossier & ":" & Environment.GetEnvironmentVariable("PATH"))
+        End If
+    End Sub
+
+    ''' <summary>What xdg-open was handed, waiting up to five seconds for it.</summary>
+    Public Shared Function Ouvert() As String
+        For i As Integer = 1 To 50
+            If File.Exists("ouvert.txt") Then Return File.ReadAllText("ouvert.txt")
+            Threading.Thread.Sleep(100)
+        Next
+        Return Nothing
+    End Function
+End Class
+
+''' <summary>Data that several screens' tests start from.</summary>
+Public Module Donnees
+    ''' <summary>
+    ''' School 1 "Les Tilleuls" with class CP: pupils 1 to 6 in group A (Martin Léa and Durand
+    ''' Hugo first), pupil 7 in group B; observables 1 and 2 under
+    ''' Lecture\Sons\Identifier\Reconnaître, 3 under another outcome, 4 in a second sub-domain and
+    ''' 5 in a second domain.
+    ''' </summary>
+    Public Sub Classe()
+        Banc.Execute("INSERT INTO Ecole (E_Nom, E_Adresse1, E_CP, E_Ville) VALUES ('Les Tilleuls', '1 rue des Écoles', '75001', 'Paris');
+            INSERT INTO Eleve (Ecole, Classe, Groupe, Nom, Prenom, DDN, Sexe, NomPrenom) VALUES
+              (1, 'CP', 'A', 'Martin', 'Léa', '2019-03-14 00:00:00', 'F', 'Martin Léa'),
+              (1, 'CP', 'A', 'Durand', 'Hugo', '2019-05-02 00:00:00', 'M', 'Durand Hugo'),
+              (1, 'CP', 'A', 'Petit', 'Zoé', '2019-01-20 00:00:00', 'F', 'Petit Zoé'),
+              (1, 'CP', 'A', 'Roux', 'Léo', '2019-07-08 00:00:00', 'M', 'Roux Léo'),
+              (1, 'CP', 'A', 'Blanc', 'Inès', '2019-02-11 00:00:00', 'F', 'Blanc Inès'),
+              (1, 'CP', 'A', 'Morel', 'Noé', '2019-09-30 00:00:00', 'M', 'Morel Noé'),
+              (1, 'CP', 'B', 'Faure', 'Jade', '2019-04-04 00:00:00', 'F', 'Faure Jade');
+            INSERT INTO Observable (Domaine, SousDomaine, Objectif, Attendu, Titre, ImageObs, Apparence) VALUES
+              ('Lecture', 'Sons', 'Identifier', 'Reconnaître', 'Le son a', '', 'lit a'),
+              ('Lecture', 'Sons', 'Identifier', 'Reconnaître', 'Le son i', '', 'lit i'),
+              ('Lecture', 'Sons', 'Identifier', 'Nommer', 'Les lettres', '', 'nomme'),
+              ('Lecture', 'Mots', 'Lire', 'Déchiffrer', 'Un mot', '', 'déchiffre'),
+              ('Nombres', 'Calcul', 'Ajouter', 'Additionner', 'Deux et deux', '', 'calcule');")
+    End Sub
+End Module
