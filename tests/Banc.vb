@@ -64,7 +64,7 @@ Public Class Banc
                               End Sub)
         fil.SetApartmentState(ApartmentState.STA)
         fil.Start()
-        fil.Join()
+        If Not fil.Join(120000) Then Throw New TimeoutException("L'écran ne s'est pas refermé")
         If erreur IsNot Nothing Then Throw New Exception(erreur.Message, erreur)
     End Sub
 
@@ -93,6 +93,7 @@ Public Class Dialogues
     Public ReadOnly Messages As New List(Of String)
     Public Reponse As DialogResult = DialogResult.OK
     Public AuDialogue As Action(Of Form)
+    Public Erreur As Exception
     Private WithEvents Minuteur As New System.Windows.Forms.Timer With {.Interval = 50}
     Private ReadOnly vus As New HashSet(Of Form)
 
@@ -109,8 +110,16 @@ Public Class Dialogues
                 f.DialogResult = Reponse
             ElseIf f.Modal AndAlso AuDialogue IsNot Nothing Then
                 vus.Add(f)
-                AuDialogue(f)
-                f.Close()
+                Dim action As Action(Of Form) = AuDialogue
+                f.BeginInvoke(Sub()
+                                  Try
+                                      action(f)
+                                  Catch ex As Exception
+                                      Erreur = ex
+                                  End Try
+                                  f.Close()
+                                  vus.Remove(f)
+                              End Sub)
             End If
         Next
     End Sub
@@ -118,6 +127,7 @@ Public Class Dialogues
     Public Sub Dispose() Implements IDisposable.Dispose
         Minuteur.Stop()
         Minuteur.Dispose()
+        If Erreur IsNot Nothing Then Throw New Exception("Dans le dialogue : " & Erreur.Message, Erreur)
     End Sub
 End Class
 
