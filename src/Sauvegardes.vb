@@ -100,7 +100,7 @@ Public Class Sauvegardes
                 Exit Sub
             End If
 
-            My.Computer.FileSystem.CopyDirectory(dDosAppli, TextBox1.Text & "\Casoar", True)
+            My.Computer.FileSystem.CopyDirectory(dDosAppli.Replace("\", "/"), (TextBox1.Text & "\Casoar").Replace("\", "/"), True)
             MessageBox.Show("Copie terminée !", "Attention", MessageBoxButtons.OK)
             init()
         Catch ex As Exception
@@ -274,10 +274,10 @@ Public Class Sauvegardes
                 ' The current folder is moved aside first so that dDosAppli is free for the
                 ' backup. It becomes C:\Casoar_ plus day, month and four-digit year. A second
                 ' restore on the same day finds that name taken and throws.
-                My.Computer.FileSystem.MoveDirectory(dDosAppli, dDosAppli & "_" & DateTime.Today.ToString("ddMMyyyy"))
+                My.Computer.FileSystem.MoveDirectory(dDosAppli.Replace("\", "/"), (dDosAppli & "_" & DateTime.Today.ToString("ddMMyyyy")).Replace("\", "/"))
                 ' This moves rather than copies, so the backup folder no longer exists at its old
                 ' place afterwards.
-                My.Computer.FileSystem.MoveDirectory(TextBox1.Text, dDosAppli, True)
+                My.Computer.FileSystem.MoveDirectory(TextBox1.Text.Replace("\", "/"), dDosAppli.Replace("\", "/"), True)
                 MessageBox.Show("La sauvegarde est restaurée", "Félicitation", MessageBoxButtons.OK)
                 init()
             End If

@@ -276,7 +276,7 @@ Public Class Tracabilite
                 Me.DateTimePicker1.Visible = True
                 If Me.ComboBox4.Text = "égale à" Then
                     If Me.ComboBox5.Text <> Nothing Then
-                        requete2 = "DateAction >#" & Me.DateTimePicker1.Value.AddDays(-1) & "# AND DateAction <#" & Me.DateTimePicker1.Value.AddDays(1) & "#"
+                        requete2 = Me.ComboBox3.Text & " >#" & Me.DateTimePicker1.Value.AddDays(-1) & "# AND " & Me.ComboBox3.Text & " <#" & Me.DateTimePicker1.Value.AddDays(1) & "#"
                         requete1 = requete1 + "=#"
                         separateur2 = "#"
                     Else
