@@ -294,7 +294,6 @@ Public Class ConstructionCahier
             Classe = ComboBox1.Text
             OleConnect = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(OleConnect)
-            ComboBox2.Items.Add("Tous")
             ' Class and pupil name are both matched with LIKE. The parameter order must follow the
             ' ? marks: class, then school, then name.
             Ssql = "SELECT * FROM Eleve where Classe like ? AND Ecole=(select ID_Ecole from Ecole where E_Nom=?) and NomPrenom like ?;"

@@ -45,7 +45,11 @@ Public Class ConstructionCahierTests
 
     <Fact>
     Public Sub VoirEcritLeCahierDeLEleveAvecSaCouvertureSesDomainesEtSesObservables()
-        Ecran(Sub() Construit("Martin Léa").Close())
+        Ecran(Sub()
+                  Dim c = Construit("Martin Léa")
+                  Assert.Equal(1, c.ComboBox2.Items.Cast(Of String)().Count(Function(e) e = "Tous"))
+                  c.Close()
+              End Sub)
         Dim images As Integer
         Assert.Equal({"Mon cahier", "de réussites", "année", "CP", "Martin Léa", "Les Tilleuls", "1 rue des Écoles", "75001 Paris",
                       "Lecture", "Le son a", "lit a", "Nombres", "Deux et deux", "calcule"}, Paragraphes("C:/Casoar/Martin Léa.docx", images))
