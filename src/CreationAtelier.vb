@@ -40,8 +40,8 @@ Public Class CreationAtelier
 
     Private Sub CreationAtelier_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         init()
-        ChargeEcole()
-        ChargeObservable()
+        ChargeListe(ComboBox1, tIdEcole, "SELECT E_Nom, ID_Ecole FROM Ecole;")
+        ChargeListe(ComboBox4, tIdObservable, "SELECT Titre, ID_Observable FROM Observable WHERE Domaine like ? AND SousDomaine like ? AND Objectif like ? AND Attendu like ? ORDER BY Titre;", Domaine, SousDomaine, Objectif, Attendu)
     End Sub
 
     Private Sub init()
@@ -55,8 +55,6 @@ Public Class CreationAtelier
         ComboBox4.Text = Nothing
         ListBox1.Items.Clear()
         TextBox1.Text = Nothing
-        tIdEcole.Clear()
-        tIdObservable.Clear()
         ListeIdAtelier = Nothing
         tTabEleve = Nothing
         Domaine = TX.mot3(0, Atelier.Arbre, "\"c)
@@ -73,38 +71,12 @@ Public Class CreationAtelier
         RepImage = INI.ChargeOption(fFicIni, "[COM]", "RepertoireImage")
     End Sub
 
-    Private Sub ChargeEcole()
-        Dim Conn As OleDbConnection
-        Dim Commm As New OleDbCommand()
-        Dim MyReader As OleDbDataReader
-        Try
-            LG.EcrireLog(fFicLog, "CreationAtelier - ChargeEcole")
-            Conn = SGBD.OuvreBase(source, provider, MotDePasse)
-            SGBD.Connection(Conn)
-            With Commm
-                .Connection = Conn
-                .CommandType = CommandType.Text
-                .CommandText = "SELECT ID_Ecole, E_Nom FROM Ecole;"
-                MyReader = .ExecuteReader
-            End With
-            While MyReader.Read
-                If Not IsDBNull(MyReader("E_Nom")) AndAlso Not ComboBox1.Items.Contains(MyReader("E_Nom")) Then
-                    ComboBox1.Items.Add(MyReader("E_Nom"))
-                    tIdEcole.Add(MyReader("ID_Ecole"))
-                End If
-            End While
-            MyReader.Close()
-            SGBD.Deconnexion(Conn)
-        Catch ex As Exception
-            LG.EcrireLog(fFicLog, ex.Message & " CreationAtelier - ChargeEcole")
-        End Try
-    End Sub
-
     ''' <summary>
     ''' Fills Combo with the distinct values of the first column of Sql, run with Valeurs in the
-    ''' order of its ? marks.
+    ''' order of its ? marks. When Ids is given, it gets the second column of each listed row, in
+    ''' the same order.
     ''' </summary>
-    Private Sub ChargeListe(Combo As ComboBox, Sql As String, ParamArray Valeurs() As Object)
+    Private Sub ChargeListe(Combo As ComboBox, Ids As List(Of Integer), Sql As String, ParamArray Valeurs() As Object)
         Dim Conn As OleDbConnection
         Dim Commm As New OleDbCommand()
         Dim MyReader As OleDbDataReader
@@ -112,6 +84,7 @@ Public Class CreationAtelier
             LG.EcrireLog(fFicLog, "CreationAtelier - ChargeListe " & Combo.Name)
             Combo.Items.Clear()
             Combo.Text = Nothing
+            If Ids IsNot Nothing Then Ids.Clear()
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
             With Commm
@@ -124,43 +97,15 @@ Public Class CreationAtelier
                 MyReader = .ExecuteReader
             End With
             While MyReader.Read
-                If Not IsDBNull(MyReader(0)) AndAlso Not Combo.Items.Contains(MyReader(0)) Then Combo.Items.Add(MyReader(0))
-            End While
-            MyReader.Close()
-            SGBD.Deconnexion(Conn)
-        Catch ex As Exception
-            LG.EcrireLog(fFicLog, ex.Message & " CreationAtelier - ChargeListe " & Combo.Name)
-        End Try
-    End Sub
-
-    Private Sub ChargeObservable()
-        Dim Conn As OleDbConnection
-        Dim Commm As New OleDbCommand()
-        Dim MyReader As OleDbDataReader
-        Try
-            LG.EcrireLog(fFicLog, "CreationAtelier - ChargeObservable")
-            Conn = SGBD.OuvreBase(source, provider, MotDePasse)
-            SGBD.Connection(Conn)
-            With Commm
-                .Connection = Conn
-                .CommandType = CommandType.Text
-                .CommandText = "SELECT ID_Observable, Titre FROM Observable WHERE Domaine like ? AND SousDomaine like ? AND Objectif like ? AND Attendu like ? ORDER BY Titre;"
-                .Parameters.AddWithValue("@Domaine", Domaine)
-                .Parameters.AddWithValue("@SousDomaine", SousDomaine)
-                .Parameters.AddWithValue("@Objectif", Objectif)
-                .Parameters.AddWithValue("@Attendu", Attendu)
-                MyReader = .ExecuteReader
-            End With
-            While MyReader.Read
-                If Not IsDBNull(MyReader("Titre")) AndAlso Not ComboBox4.Items.Contains(MyReader("Titre")) Then
-                    ComboBox4.Items.Add(MyReader("Titre"))
-                    tIdObservable.Add(MyReader("ID_Observable"))
+                If Not IsDBNull(MyReader(0)) AndAlso Not Combo.Items.Contains(MyReader(0)) Then
+                    Combo.Items.Add(MyReader(0))
+                    If Ids IsNot Nothing Then Ids.Add(MyReader(1))
                 End If
             End While
             MyReader.Close()
             SGBD.Deconnexion(Conn)
         Catch ex As Exception
-            LG.EcrireLog(fFicLog, ex.Message & " CreationAtelier - ChargeObservable")
+            LG.EcrireLog(fFicLog, ex.Message & " CreationAtelier - ChargeListe " & Combo.Name)
         End Try
     End Sub
 
@@ -227,14 +172,14 @@ Public Class CreationAtelier
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        ChargeListe(ComboBox2, "SELECT Classe FROM Eleve WHERE Ecole=? ORDER BY Classe;", tIdEcole(ComboBox1.SelectedIndex))
+        ChargeListe(ComboBox2, Nothing, "SELECT Classe FROM Eleve WHERE Ecole=? ORDER BY Classe;", tIdEcole(ComboBox1.SelectedIndex))
         ComboBox3.Items.Clear()
         ComboBox3.Text = Nothing
         ChargeAtelier()
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
-        ChargeListe(ComboBox3, "SELECT Groupe FROM Eleve WHERE Ecole=? AND Classe like ? ORDER BY Groupe;", tIdEcole(ComboBox1.SelectedIndex), ComboBox2.Text)
+        ChargeListe(ComboBox3, Nothing, "SELECT Groupe FROM Eleve WHERE Ecole=? AND Classe like ? ORDER BY Groupe;", tIdEcole(ComboBox1.SelectedIndex), ComboBox2.Text)
         ChargeAtelier()
     End Sub
 
