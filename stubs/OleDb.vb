@@ -73,7 +73,7 @@ Namespace Global.System.Data.OleDb
             If Connection.Lecteur IsNot Nothing Then Connection.Lecteur.Close()
             Dim cmd As New SqliteCommand(TraduitSql(CommandText), Connection.Base)
             For Each valeur As Object In Parameters.Valeurs
-                If TypeOf valeur Is Date Then valeur = CDate(valeur).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
+                If TypeOf valeur Is Date Then valeur = Iso(CDate(valeur))
                 cmd.Parameters.Add(New SqliteParameter With {.Value = If(valeur, DBNull.Value)})
             Next
             Return cmd
@@ -116,7 +116,7 @@ Namespace Global.System.Data.OleDb
                     Dim texte As String = m.Substring(1, m.Length - 2)
                     If Regex.IsMatch(texte, "^\d{1,4}[./-]\d{1,2}[./-]\d{1,4}( \d{1,2}:\d{2}(:\d{2})?( ?[AaPp][Mm])?)?$") AndAlso
                         Date.TryParse(texte, CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then
-                        morceaux(i) = "'" & d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
+                        morceaux(i) = "'" & Iso(d) & "'"
                     End If
                 Else
                     m = Regex.Replace(m, "\bdelete\s+\*\s+from\b", "DELETE FROM", RegexOptions.IgnoreCase)
@@ -126,12 +126,17 @@ Namespace Global.System.Data.OleDb
             Return String.Join("", morceaux)
         End Function
 
+        ' The text that SQLite reads back as a date from a DATETIME column, and sorts as one.
+        Private Shared Function Iso(d As Date) As String
+            Return d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
+        End Function
+
         Private Shared Function DateAccess(m As Match) As String
             Dim d As Date
             If Not Date.TryParse(m.Groups(1).Value, CultureInfo.GetCultureInfo("en-US"), DateTimeStyles.None, d) Then
                 d = Date.Parse(m.Groups(1).Value, CultureInfo.GetCultureInfo("fr-FR"))
             End If
-            Return "'" & d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
+            Return "'" & Iso(d) & "'"
         End Function
     End Class
 
