@@ -4,6 +4,7 @@
 set -e -o pipefail
 ROOT=$(cd "$(dirname "$0")" && pwd)
 cd "$ROOT"
+export DOTNET_CLI_UI_LANGUAGE=en
 dotnet build tests/Casoar.Tests.vbproj -nologo -v q
 mkdir -p build
 gcc -shared -fPIC -O2 -o build/drive_c.so stubs/drive_c.c -ldl

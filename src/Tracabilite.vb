@@ -276,7 +276,7 @@ Public Class Tracabilite
                 Me.DateTimePicker1.Visible = True
                 If Me.ComboBox4.Text = "égale à" Then
                     If Me.ComboBox5.Text <> Nothing Then
-                        requete2 = Me.ComboBox3.Text & " >#" & Me.DateTimePicker1.Value.AddDays(-1) & "# AND " & Me.ComboBox3.Text & " <#" & Me.DateTimePicker1.Value.AddDays(1) & "#"
+                        requete2 = Me.ComboBox3.Text & " >#" & Me.DateTimePicker1.Value.AddDays(-1).ToString("M\/d\/yyyy") & "# AND " & Me.ComboBox3.Text & " <#" & Me.DateTimePicker1.Value.AddDays(1).ToString("M\/d\/yyyy") & "#"
                         requete1 = requete1 + "=#"
                         separateur2 = "#"
                     Else
@@ -352,7 +352,7 @@ Public Class Tracabilite
             End If
             If type = "System.DateTime" Then
                 tbchaine = Me.ComboBox5.Text.Split("/"c)
-                chnform = Me.DateTimePicker1.Value.Day() & "/" & Me.DateTimePicker1.Value.Month() & "/" & Me.DateTimePicker1.Value.Year()
+                chnform = Me.DateTimePicker1.Value.Month() & "/" & Me.DateTimePicker1.Value.Day() & "/" & Me.DateTimePicker1.Value.Year()
                 chaine = requete1 + chnform + separateur2
                 If requete2 <> Nothing Then
                     chaine = requete2

@@ -109,7 +109,7 @@ Public Class OutilsTests
                       Appelle(t, "Button12_Click")
                       Appelle(t, "Button14_Click")
                       Appelle(t, "Button11_Click")
-                      Condition(t, "DDN", "supérieur à", New Date(2019, 6, 15))
+                      Condition(t, "DDN", "supérieur à", New Date(2019, 5, 1))
                       Appelle(t, "Button13_Click")
                       Condition(t, "NomPrenom", "contient", "o")
                       Appelle(t, "Button13_Click")
@@ -117,12 +117,12 @@ Public Class OutilsTests
                       Appelle(t, "Button12_Click")
                       t.ComboBox6.Text = "NomPrenom"
                       Appelle(t, "Button5_Click")
-                      Assert.Equal("SELECT NomPrenom,Sexe FROM Eleve WHERE ((Groupe LIKE 'B') OR (DDN>#15/6/2019# AND NomPrenom LIKE '%o%' AND ID_Eleve<6)) ORDER BY NomPrenom;", t.TextBox1.Text)
+                      Assert.Equal("SELECT NomPrenom,Sexe FROM Eleve WHERE ((Groupe LIKE 'B') OR (DDN>#5/1/2019# AND NomPrenom LIKE '%o%' AND ID_Eleve<6)) ORDER BY NomPrenom;", t.TextBox1.Text)
                       Assert.Empty(d.Messages)
                       t.Close()
                   End Using
               End Sub)
-        Assert.Equal({"NomPrenom;Sexe;", "Faure Jade;F;", "Roux Léo;M;"}, File.ReadAllLines("C:/Casoar/sql.csv"))
+        Assert.Equal({"NomPrenom;Sexe;", "Durand Hugo;M;", "Faure Jade;F;", "Roux Léo;M;"}, File.ReadAllLines("C:/Casoar/sql.csv"))
         Assert.Equal("C:\Casoar\sql.csv", Ouvreur.Ouvert())
     End Sub
 
@@ -130,16 +130,17 @@ Public Class OutilsTests
     Public Sub ExtraireTrouveUneDateEgale()
         Ouvreur.Installe()
         Ecran(Sub()
+                  Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("fr-FR")
                   Dim t As New Tracabilite()
                   t.Show()
                   t.ComboBox1.Text = "Eleve"
                   t.ComboBox2.Text = "NomPrenom"
                   Appelle(t, "Button1_Click")
-                  Condition(t, "DDN", "égale à", New Date(2019, 3, 14))
+                  Condition(t, "DDN", "égale à", New Date(2019, 5, 2))
                   Appelle(t, "Button5_Click")
                   t.Close()
               End Sub)
-        Assert.Equal({"NomPrenom;", "Martin Léa;"}, File.ReadAllLines("C:/Casoar/sql.csv"))
+        Assert.Equal({"NomPrenom;", "Durand Hugo;"}, File.ReadAllLines("C:/Casoar/sql.csv"))
     End Sub
 
     <Fact>
