@@ -7,9 +7,9 @@ Partial Class ConstructionCahier
 
     ''' <summary>
     ''' Writes the follow-up notebook of one pupil as "NomPrenom.docx" in RepBD: a cover page when
-    ''' AvecEntete, then for each domain (its title when AvecTitre) the observables that the pupil
-    ''' validated between the two dates, with their picture and appearance. The file is then
-    ''' opened with its program.
+    ''' AvecEntete, then for each domain the observables that the pupil validated between the two
+    ''' dates, with their picture and appearance, after the domain's title (when AvecTitre) if
+    ''' there is any. The file is then opened with its program.
     ''' </summary>
     Private Sub UnCahier(Eleve As String)
         Dim OleConnect As OleDbConnection
@@ -42,7 +42,7 @@ Partial Class ConstructionCahier
                     Corps.AppendChild(New W.Paragraph(New W.Run(New W.Break() With {.Type = W.BreakValues.Page})))
                 End If
                 For Each Domaine As String In tTabDomaine
-                    If AvecTitre Then Corps.AppendChild(ParagrapheTexte(Domaine, 36, True))
+                    Dim TitreAEcrire As Boolean = AvecTitre
                     OleConnect = SGBD.OuvreBase(source, provider, MotDePasse)
                     SGBD.Connection(OleConnect)
                     Ssql = "SELECT Observable.Titre, Observable.ImageObs, Observable.Apparence FROM Observable, CarnetSuivi WHERE Observable.ID_Observable=CarnetSuivi.ID_Observable AND CarnetSuivi.Valide=TRUE AND CarnetSuivi.ID_Eleve=? AND Observable.Domaine=? AND CarnetSuivi.DateSaisie>=? AND CarnetSuivi.DateSaisie<? ORDER BY Observable.Titre;"
@@ -58,6 +58,10 @@ Partial Class ConstructionCahier
                         OleReader = .ExecuteReader
                     End With
                     Do While OleReader.Read()
+                        If TitreAEcrire Then
+                            Corps.AppendChild(ParagrapheTexte(Domaine, 36, True))
+                            TitreAEcrire = False
+                        End If
                         If Not IsDBNull(OleReader("Titre")) Then Corps.AppendChild(ParagrapheTexte(OleReader("Titre"), 28, True))
                         If Not IsDBNull(OleReader("ImageObs")) AndAlso File.Exists(OleReader("ImageObs")) Then Corps.AppendChild(ParagrapheImage(Principal, OleReader("ImageObs")))
                         If Not IsDBNull(OleReader("Apparence")) Then Corps.AppendChild(ParagrapheTexte(OleReader("Apparence"), 24, False))

@@ -63,6 +63,8 @@ Public Class ConstructionCahierTests
         Dim images As Integer
         Assert.Equal({"Le son a", "lit a"}, Paragraphes("C:/Casoar/Martin Léa.docx", images))
         Assert.Equal(1, images)
+        Ecran(Sub() Construit("Martin Léa", -20, False, True).Close())
+        Assert.Equal({"Lecture", "Le son a", "lit a"}, Paragraphes("C:/Casoar/Martin Léa.docx", images))
     End Sub
 
     <Fact>
