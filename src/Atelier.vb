@@ -82,7 +82,7 @@ Public Class Atelier
             ' OuvreBase only builds the connection; Connection opens it.
             cBase = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(cBase)
-            Sql = "SELECT * FROM Observable"
+            Sql = "SELECT * FROM Observable ORDER BY Domaine, SousDomaine, Objectif, Attendu"
 
             With cCommande
                 .Connection = cBase

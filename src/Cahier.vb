@@ -109,7 +109,7 @@ Public Class Cahier
             '***string de requete passée à la procédure (access, WHERE if)
 
             SQL = "SELECT * " & _
-                  "FROM Observable"
+                  "FROM Observable ORDER BY Domaine, SousDomaine, Objectif, Attendu"
 
 
             With cmd
@@ -172,10 +172,10 @@ Public Class Cahier
                             If Not TreeView1.Nodes.Item(i).Nodes.ContainsKey(rs("SousDomaine")) Then
                                 LG.EcrireLog(fFicLog, "Nouveau Sous-Domaine trouvé :" & rs("SousDomaine"))
                                 TreeView1.Nodes.Item(i).Nodes.Add(rs("SousDomaine"), rs("SousDomaine"))
-                                ' Item(indexSousDomaine) reaches the sub-domain just added only
-                                ' while indexSousDomaine equals this domain's earlier child count.
-                                ' The counter is shared by all domains and is reset only when a
-                                ' new domain is created.
+                                ' Item(indexSousDomaine) reaches the sub-domain just added, since
+                                ' indexSousDomaine equals this domain's earlier child count: the rows
+                                ' come ordered, so each domain's rows follow one another and the
+                                ' counter is reset when a new domain is created.
                                 TreeView1.Nodes.Item(i).Nodes.Item(indexSousDomaine).Nodes.Add(rs("Objectif"), rs("Objectif"))
                                 TreeView1.Nodes.Item(i).Nodes.Item(indexSousDomaine).Nodes.Item(0).Nodes.Add(rs("Attendu"), rs("Attendu"))
                                 indexSousDomaine = indexSousDomaine + 1
@@ -201,10 +201,10 @@ Public Class Cahier
                                         If Not TreeView1.Nodes.Item(i).Nodes.Item(j).Nodes.ContainsKey(rs("Objectif")) Then
                                             LG.EcrireLog(fFicLog, "Nouvel objectif trouvé :" & rs("Objectif"))
                                             TreeView1.Nodes.Item(i).Nodes.Item(j).Nodes.Add(rs("Objectif"), rs("Objectif"))
-                                            ' Item(indexObjectif) has the same condition as
-                                            ' indexSousDomaine: it must equal the sub-domain's
-                                            ' earlier child count. The counter is reset on each
-                                            ' new domain or sub-domain.
+                                            ' Like indexSousDomaine, indexObjectif equals the
+                                            ' sub-domain's earlier child count, since the rows come
+                                            ' ordered and the counter is reset on each new domain
+                                            ' or sub-domain.
                                             TreeView1.Nodes.Item(i).Nodes.Item(j).Nodes.Item(indexObjectif).Nodes.Add(rs("Attendu"), rs("Attendu"))
                                             indexObjectif = indexObjectif + 1
                                             indexAttendu = 1

@@ -27,18 +27,19 @@ Public Class AtelierTests
 
     <Fact>
     Public Sub LArbreDesAteliersOuvreLaCreationSurUnAttendu()
+        Donnees.ObservablesEnDesordre()
         Dim ouvert As String = Nothing
         Ecran(Sub()
                   Using d As New Dialogues()
                       d.AuDialogue = Sub(f) ouvert = f.Name & "|" & CType(f, CreationAtelier).Label8.Text & "|" & CType(f, CreationAtelier).ComboBox4.Items.Count
                       Dim a As Atelier = Formes.Forms.Atelier
                       a.Show()
-                      Assert.Equal({"Lecture", "Nombres"}, a.TreeView1.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+                      Assert.Equal("Langage(Ecrit(Copier(Recopier)),Oral(Dire(Raconter),Phonologie(Syllaber))),Lecture(Mots(Lire(Déchiffrer)),Sons(Discriminer(Comparer),Identifier(Nommer,Reconnaître))),Nombres(Calcul(Ajouter(Additionner),Compter(Dénombrer)))", Arbre(a.TreeView1.Nodes))
                       Appelle(a, "Button2_Click")
                       Assert.True(a.TreeView1.Nodes(1).Nodes(0).Nodes(0).IsExpanded)
-                      a.TreeView1.SelectedNode = a.TreeView1.Nodes(0).Nodes(0).Nodes(0)
+                      a.TreeView1.SelectedNode = a.TreeView1.Nodes(1).Nodes(1).Nodes(1)
                       Assert.Null(ouvert)
-                      a.TreeView1.SelectedNode = a.TreeView1.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+                      a.TreeView1.SelectedNode = a.TreeView1.Nodes(1).Nodes(1).Nodes(1).Nodes(1)
                       a.Close()
                   End Using
               End Sub)

@@ -82,6 +82,11 @@ Public Class Banc
     Public Shared Function Champ(cible As Object, nom As String) As Object
         Return cible.GetType().GetField(nom, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(cible)
     End Function
+
+    ''' <summary>A tree as text: "Parent(Child,Child),Parent".</summary>
+    Public Shared Function Arbre(noeuds As TreeNodeCollection) As String
+        Return String.Join(",", noeuds.Cast(Of TreeNode)().Select(Function(n) n.Text & If(n.Nodes.Count > 0, "(" & Arbre(n.Nodes) & ")", "")))
+    End Function
 End Class
 
 ''' <summary>
@@ -180,5 +185,15 @@ Public Module Donnees
               ('Lecture', 'Sons', 'Identifier', 'Nommer', 'Les lettres', '', 'nomme'),
               ('Lecture', 'Mots', 'Lire', 'Déchiffrer', 'Un mot', '', 'déchiffre'),
               ('Nombres', 'Calcul', 'Ajouter', 'Additionner', 'Deux et deux', '', 'calcule');")
+    End Sub
+
+    ''' <summary>Observables added later, their rows mixing domains, sub-domains and objectives.</summary>
+    Public Sub ObservablesEnDesordre()
+        Banc.Execute("INSERT INTO Observable (Domaine, SousDomaine, Objectif, Attendu, Titre, ImageObs, Apparence) VALUES
+              ('Langage', 'Oral', 'Dire', 'Raconter', 'Une histoire', '', 'raconte'),
+              ('Nombres', 'Calcul', 'Compter', 'Dénombrer', 'Jusqu''à dix', '', 'compte'),
+              ('Lecture', 'Sons', 'Discriminer', 'Comparer', 'a ou i', '', 'compare'),
+              ('Langage', 'Ecrit', 'Copier', 'Recopier', 'Un mot', '', 'copie'),
+              ('Langage', 'Oral', 'Phonologie', 'Syllaber', 'Les syllabes', '', 'syllabe');")
     End Sub
 End Module
