@@ -248,6 +248,9 @@ Public Class Config 'configuration base de donnee
             If TextBox1.Text <> RepBD Then
                 LG.EcrireLog(fFicLog, "Config - Repertoire Repertoire " & TextBox1.Text)
             End If
+            If TextBox2.Text <> RepImage Then
+                LG.EcrireLog(fFicLog, "Config - Repertoire Image " & TextBox2.Text)
+            End If
 
         Catch ex As Exception
             LG.EcrireLog(fFicLog, "Config - TrouveTrace - " & ex.Message) 'ecrit le log

@@ -19,13 +19,16 @@ Public Class ConfigTests
                   Assert.Equal("secret", relue.TextBox7.Text)
                   Assert.Equal("C:\Casoar\Cahiers", relue.TextBox1.Text)
                   Assert.Equal(30D, relue.NumericUpDown1.Value)
-                  relue.Close()
+                  relue.TextBox2.Text = "C:\Casoar\Photos"
+                  Appelle(relue, "Button2_Click")
               End Sub)
         Assert.Equal({"[BASE]", "FichierBase=C:\Casoar\Casoar.accdb", "Provider=Microsoft.ACE.OLEDB.12.0", "MotDePasse=secret", "Timer=30",
-                      "[COM]", "Repertoire=C:\Casoar\Cahiers", "RepertoireImage=C:\Casoar\Images"}, File.ReadAllLines("C:/Casoar/Casoar.ini"))
+                      "[COM]", "Repertoire=C:\Casoar\Cahiers", "RepertoireImage=C:\Casoar\Photos"}, File.ReadAllLines("C:/Casoar/Casoar.ini"))
         Dim journal As String = File.ReadAllText("C:/Casoar/log.txt")
-        Assert.Contains("Config - Mot de passe modifié", journal)
-        Assert.Contains("Config - Repertoire Repertoire C:\Casoar\Cahiers", journal)
+        For Each trace In {"Config - Mot de passe modifié", "Config - Repertoire Repertoire C:\Casoar\Cahiers", "Config - Repertoire Image C:\Casoar\Photos"}
+            Assert.Single(File.ReadAllLines("C:/Casoar/log.txt").Where(Function(l) l.Contains(trace)))
+        Next
+        Assert.DoesNotContain("Config - Repertoire Image C:\Casoar\Images", journal)
         Assert.DoesNotContain("Fichier de base de données", journal)
         Assert.DoesNotContain("secret", journal)
     End Sub
