@@ -49,7 +49,7 @@ Public Class Sauvegardes
     Private Function VerifDossier(adresse As String) As Boolean
         Dim replist() As String = Nothing
         Try
-            replist = adresse.Split("\") 'récupération du répertoir de la variable adresse
+            replist = adresse.Split("\"c, "/"c) 'récupération du répertoir de la variable adresse
             ' A path ending in "\" gives an empty last element and is rejected.
             If replist(replist.Count - 1) <> "Casoar" Then 'lecture du nom du dernier élément de la liste (nom du dossier)
                 MessageBox.Show("Le repertoire ne se nomme pas Casoar, ce n'est probablement pas un dossier de sauvegarde original", "Attention", MessageBoxButtons.OK)

@@ -6,18 +6,19 @@ Public Class SauvegardesTests
     <Fact>
     Public Sub SauverCopieLeDossierEtRestaurerRemetUneSauvegardeValide()
         Directory.CreateDirectory("C:/Vide/Casoar")
+        Dim choisi As String = Path.GetFullPath("C:/Sauvegarde")
         Ecran(Sub()
                   Using d As New Dialogues()
                       Dim s As New Sauvegardes()
                       s.Show()
-                      s.TextBox1.Text = "C:\Sauvegarde"
+                      s.TextBox1.Text = choisi
                       Appelle(s, "Button2_Click")
                       Assert.True(File.Exists("C:/Sauvegarde/Casoar/Casoar.accdb"))
                       Assert.True(File.Exists("C:/Sauvegarde/Casoar/Casoar.ini"))
                       Assert.True(Directory.Exists("C:/Sauvegarde/Casoar/Images"))
                       Execute("INSERT INTO Ecole (E_Nom) VALUES ('Après la sauvegarde')")
 
-                      For Each dossier In {"C:\Sauvegarde", "C:\Vide\Casoar", "C:\Sauvegarde\Casoar"}
+                      For Each dossier In {choisi, "C:\Vide\Casoar", choisi & "/Casoar"}
                           s.TextBox1.Text = dossier
                           Appelle(s, "Button4_Click")
                       Next
