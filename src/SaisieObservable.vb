@@ -689,7 +689,6 @@ Public Class SaisieObservable
             Else
                 MessageBox.Show("Il manque l'école", "Attention", MessageBoxButtons.OK)
             End If
-            TX.ecrire(MemoireUser, ComboBox4.Text & "|" & ComboBox1.Text & "|" & ComboBox2.Text)
         Catch ex As Exception
 
         End Try

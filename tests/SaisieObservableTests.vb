@@ -78,15 +78,18 @@ Public Class SaisieObservableTests
                       Dim s = Saisie()
                       s.ComboBox2.SelectedIndex = 1
                       Appelle(s, "Button5_Click")
+                      Assert.Equal({"Les Tilleuls|CP|B"}, File.ReadAllLines("C:/Casoar/mem.txt"))
                       Appelle(s, "Button3_Click")
                       Assert.Equal("", s.ComboBox4.Text)
                       Appelle(s, "Button6_Click")
                       Assert.Equal({"Les Tilleuls", "CP", "B"}, {s.ComboBox4.Text, s.ComboBox1.Text, s.ComboBox2.Text})
                       Assert.Equal({"Faure Jade"}, s.CheckedListBox1.Items.Cast(Of String)())
-                      Assert.Equal({"la sélection est en mémoire"}, d.Messages)
+                      s.ComboBox1.SelectedIndex = -1
+                      Appelle(s, "Button5_Click")
+                      Assert.Equal({"la sélection est en mémoire", "Il manque la classe"}, d.Messages)
                       s.Close()
                   End Using
               End Sub)
-        Assert.Equal("Les Tilleuls|CP|B", File.ReadAllLines("C:/Casoar/mem.txt")(0))
+        Assert.Empty(File.ReadAllLines("C:/Casoar/mem.txt"))
     End Sub
 End Class
