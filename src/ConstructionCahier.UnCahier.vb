@@ -15,12 +15,11 @@ Partial Class ConstructionCahier
         Dim OleConnect As OleDbConnection
         Dim OleCmd As New OleDbCommand
         Dim OleReader As OleDbDataReader
-        Dim Ssql As String = Nothing
         Dim Fichier As String = Nothing
         Try
             Journal.EcrireLog(fFicLog, "ConstructionCahier - UnCahier " & Eleve)
             ChargeUnEleve(Eleve)
-            ChargeDomaineEleve("SELECT DISTINCT Domaine FROM Observable WHERE ID_Observable IN (SELECT ID_Observable FROM CarnetSuivi WHERE Valide=TRUE AND ID_Eleve=" & IDEleve & ");")
+            ChargeDomaineEleve("SELECT DISTINCT Domaine FROM Observable WHERE ID_Observable IN (SELECT ID_Observable FROM CarnetSuivi WHERE Valide=TRUE AND ID_Eleve=?);", IDEleve)
             If RepBD = Nothing Then RepBD = "C:\Casoar"
             Fichier = RepBD & "\" & Eleve & ".docx"
             Using Doc As WordprocessingDocument = WordprocessingDocument.Create(Fichier, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
@@ -41,16 +40,15 @@ Partial Class ConstructionCahier
                     Corps.AppendChild(ParagrapheTexte(CP & " " & Ville, 24, False))
                     Corps.AppendChild(New W.Paragraph(New W.Run(New W.Break() With {.Type = W.BreakValues.Page})))
                 End If
+                OleConnect = SGBD.OuvreBase(source, provider, MotDePasse)
+                SGBD.Connection(OleConnect)
+                OleCmd.Connection = OleConnect
+                OleCmd.CommandType = CommandType.Text
+                OleCmd.CommandText = "SELECT Observable.Titre, Observable.ImageObs, Observable.Apparence FROM Observable, CarnetSuivi WHERE Observable.ID_Observable=CarnetSuivi.ID_Observable AND CarnetSuivi.Valide=TRUE AND CarnetSuivi.ID_Eleve=? AND Observable.Domaine=? AND CarnetSuivi.DateSaisie>=? AND CarnetSuivi.DateSaisie<? ORDER BY Observable.Titre;"
                 For Each Domaine As String In tTabDomaine
                     Dim TitreAEcrire As Boolean = AvecTitre
-                    OleConnect = SGBD.OuvreBase(source, provider, MotDePasse)
-                    SGBD.Connection(OleConnect)
-                    Ssql = "SELECT Observable.Titre, Observable.ImageObs, Observable.Apparence FROM Observable, CarnetSuivi WHERE Observable.ID_Observable=CarnetSuivi.ID_Observable AND CarnetSuivi.Valide=TRUE AND CarnetSuivi.ID_Eleve=? AND Observable.Domaine=? AND CarnetSuivi.DateSaisie>=? AND CarnetSuivi.DateSaisie<? ORDER BY Observable.Titre;"
                     With OleCmd
                         .Parameters.Clear()
-                        .Connection = OleConnect
-                        .CommandType = CommandType.Text
-                        .CommandText = Ssql
                         .Parameters.AddWithValue("@ID_Eleve", IDEleve)
                         .Parameters.AddWithValue("@Domaine", Domaine)
                         .Parameters.AddWithValue("@Debut", DateTimePicker1.Value.Date)
@@ -67,8 +65,8 @@ Partial Class ConstructionCahier
                         If Not IsDBNull(OleReader("Apparence")) Then Corps.AppendChild(ParagrapheTexte(OleReader("Apparence"), 24, False))
                     Loop
                     OleReader.Close()
-                    SGBD.Deconnexion(OleConnect)
                 Next
+                SGBD.Deconnexion(OleConnect)
                 Principal.Document.Save()
             End Using
             Journal.EcrireLog(fFicLog, "ConstructionCahier - UnCahier, fichier " & Fichier)

@@ -409,7 +409,7 @@ Public Class ConstructionCahier
     ''' sSQL is run exactly as given, with no parameters. The caller must pass a complete query that
     ''' returns a Domaine column.
     ''' </summary>
-    Private Sub ChargeDomaineEleve(sSQL As String)
+    Private Sub ChargeDomaineEleve(sSQL As String, ParamArray Valeurs() As Object)
         Dim OleConnect As OleDbConnection
         Dim OleCmd As New OleDbCommand
         Dim OleReader As OleDbDataReader
@@ -428,6 +428,9 @@ Public Class ConstructionCahier
                 .Connection = OleConnect
                 .CommandType = CommandType.Text
                 .CommandText = sSQL
+                For Each Valeur As Object In Valeurs
+                    .Parameters.AddWithValue("@Valeur", Valeur)
+                Next
                 OleReader = .ExecuteReader
             End With
             If Not OleReader.HasRows Then

@@ -17,7 +17,6 @@ Public Class CreationAtelier
     Dim source As String = Nothing
     Dim provider As String = Nothing
     Dim MotDePasse As String = Nothing
-    Dim RepImage As String = Nothing
     Dim Domaine As String = Nothing
     Dim SousDomaine As String = Nothing
     Dim Objectif As String = Nothing
@@ -45,14 +44,11 @@ Public Class CreationAtelier
     End Sub
 
     Private Sub init()
-        ComboBox1.Items.Clear()
-        ComboBox1.Text = Nothing
+        ' ComboBox1 and ComboBox4 are emptied by ChargeListe when the Load fills them.
         ComboBox2.Items.Clear()
         ComboBox2.Text = Nothing
         ComboBox3.Items.Clear()
         ComboBox3.Text = Nothing
-        ComboBox4.Items.Clear()
-        ComboBox4.Text = Nothing
         ListBox1.Items.Clear()
         TextBox1.Text = Nothing
         ListeIdAtelier = Nothing
@@ -68,7 +64,6 @@ Public Class CreationAtelier
         source = INI.ChargeOption(fFicIni, "[BASE]", "FichierBase")
         provider = INI.ChargeOption(fFicIni, "[BASE]", "Provider")
         MotDePasse = INI.ChargeOption(fFicIni, "[BASE]", "MotDePasse")
-        RepImage = INI.ChargeOption(fFicIni, "[COM]", "RepertoireImage")
     End Sub
 
     ''' <summary>
