@@ -406,8 +406,8 @@ Public Class ConstructionCahier
     End Sub
 
     ''' <summary>
-    ''' sSQL is run exactly as given, with no parameters. The caller must pass a complete query that
-    ''' returns a Domaine column.
+    ''' sSQL is run with Valeurs bound to its ? parameters, in order. The caller must pass a complete
+    ''' query that returns a Domaine column.
     ''' </summary>
     Private Sub ChargeDomaineEleve(sSQL As String, ParamArray Valeurs() As Object)
         Dim OleConnect As OleDbConnection

@@ -672,12 +672,12 @@ Public Class SaisieObservable
         Dim MemoireUser As String = "C:\Casoar\mem.txt"
 
         Try
-            TX.creer(MemoireUser)
             If (ComboBox4.Text <> Nothing) Then
                 If (ComboBox1.Text <> Nothing) Then
                     If (ComboBox2.Text <> Nothing) Then
                         ' The selection is stored as "school|class|group", and Button6 reads the
                         ' three parts back by position.
+                        TX.creer(MemoireUser)
                         TX.ecrire(MemoireUser, ComboBox4.Text & "|" & ComboBox1.Text & "|" & ComboBox2.Text)
                         MessageBox.Show("la sélection est en mémoire", "OK", MessageBoxButtons.OK)
                     Else

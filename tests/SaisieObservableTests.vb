@@ -87,9 +87,11 @@ Public Class SaisieObservableTests
                       s.ComboBox1.SelectedIndex = -1
                       Appelle(s, "Button5_Click")
                       Assert.Equal({"la sélection est en mémoire", "Il manque la classe"}, d.Messages)
+                      Assert.Equal({"Les Tilleuls|CP|B"}, File.ReadAllLines("C:/Casoar/mem.txt"))
+                      Appelle(s, "Button6_Click")
+                      Assert.Equal({"Les Tilleuls", "CP", "B"}, {s.ComboBox4.Text, s.ComboBox1.Text, s.ComboBox2.Text})
                       s.Close()
                   End Using
               End Sub)
-        Assert.Empty(File.ReadAllLines("C:/Casoar/mem.txt"))
     End Sub
 End Class
