@@ -174,8 +174,7 @@ Public Class Config 'configuration base de donnee
             TX.creer(fFicIni) 'test si le fichier Ini existe
             fNum = FreeFile()
             If File.Exists(fFicIni) = False Then TX.creer(fFicIni)
-            ' The file is opened in Append mode, so these lines are added after whatever the file
-            ' already holds.
+            ' TX.creer has just emptied the file, so each save replaces both sections.
             FileOpen(fNum, fFicIni, OpenMode.Append) 'ouvre le fichier en ajout
             PrintLine(fNum, "[BASE]")
             PrintLine(fNum, "FichierBase=" & TextBox8.Text)

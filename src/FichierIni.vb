@@ -90,7 +90,7 @@ Public Class FichierIni
                             ' dans le bon bloc , on teste la ligne 
                             separateur = Linea.Split(sKey)
                             ' si c'est la bonne  
-                            If separateur(0) = sLigne Then
+                            If separateur(0) = sLigne And separateur.Length > 1 Then
                                 ' Only the text between the first and second "=" is returned, so
                                 ' "key=a=b" gives "a". The first matching key in the block wins.
                                 ChargeOption = separateur(1)

@@ -105,7 +105,7 @@ Public Class Lg
 
         Try
             'formate la date et l'heure courantes
-            strcourant = DateTime.Now.ToString("yyyyMMdd_hhmmss")
+            strcourant = DateTime.Now.ToString("yyyyMMdd_HHmmss")
 
             If File.Exists(fFiclog) Then
                 ' copie le fichier avec le nouveau nom 

@@ -104,6 +104,7 @@ Public Class Sauvegardes
             MessageBox.Show("Copie terminée !", "Attention", MessageBoxButtons.OK)
             init()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Sauvegardes", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, "Sauvegardes - Sauvegarde " & ex.Message)
         End Try
     End Sub
@@ -149,7 +150,7 @@ Public Class Sauvegardes
 
             ' The task name must stay identical to the one in SupTABat, and the /TR path must
             ' match the file CopieBat writes, or deleting or running the task misses it.
-            ligne = "SCHTASKS /Create /SC " & periode & " /ST " & ComboBox2.Text & " /TN Casaor /TR C:\Casoar\Casoar.bat"
+            ligne = "SCHTASKS /Create /SC " & periode & " /ST " & ComboBox2.Text & " /TN Casaor /TR C:\Casoar\Casoar.bat /F"
             TX.creer(dDosAppli & "\TPCasoar.bat")
             TX.ecrire(dDosAppli & "\TPCasoar.bat", ligne)
             ' Process.Start does not wait, so True only means the batch was launched, not that the

@@ -82,9 +82,9 @@ Public Class Stat
                 ' an OLE DB connection holds only one open reader at a time.
                 monReader = .ExecuteReader
             End With
-            ' A query returning no rows ends the load here, and every label and list after it
-            ' keeps its blank state. A Count(*) without GROUP BY returns exactly one row even on
-            ' an empty table, giving 0.
+            ' A count query returning no rows ends the load here, and every label and list after
+            ' it keeps its blank state. A Count(*) without GROUP BY returns exactly one row even on
+            ' an empty table, giving 0. A list with no rows stays empty and the load goes on.
             If monReader.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Stat - ChargeDonnees, pas de d'école trouvée")
                 Exit Sub
@@ -230,7 +230,6 @@ Public Class Stat
             End With
             If monReader.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Stat - ChargeDonnees, pas d'observable trouvé dans le cahier de suivi")
-                Exit Sub
             End If
             Do While monReader.Read
                 ListBox1.Items.Add(monReader("Num") & " = " & monReader("Domaine") & " - " & monReader("SousDomaine") & " - " & monReader("Objectif") & " - " & monReader("Attendu"))
@@ -269,7 +268,6 @@ Public Class Stat
             End With
             If monReader.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Stat - ChargeDonnees, pas d'observable trouvé dans le cahier de suivi")
-                Exit Sub
             End If
             Do While monReader.Read
                 ListBox2.Items.Add(monReader("Num") & " = " & monReader("Nom_A"))
@@ -289,7 +287,6 @@ Public Class Stat
             End With
             If monReader.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Stat - ChargeDonnees, pas d'observable trouvé dans les ateliers")
-                Exit Sub
             End If
             Do While monReader.Read
                 ListBox3.Items.Add(monReader("Num") & " = " & monReader("Domaine") & " - " & monReader("SousDomaine") & " - " & monReader("Objectif") & " - " & monReader("Attendu"))

@@ -54,7 +54,7 @@ Public Class Supression
     ''' empty.
     ''' </summary>
     Private Sub ChargeDonnees()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand
         Dim dr As OleDbDataReader
         Dim sSQL As String = Nothing
@@ -74,6 +74,7 @@ Public Class Supression
             End With
             If dr.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Suppression - ChargeDonnees, pas de d'école trouvée")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -93,6 +94,7 @@ Public Class Supression
             End With
             If dr.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Suppression - ChargeDonnees, pas de d'élève trouvé")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -111,6 +113,7 @@ Public Class Supression
             End With
             If dr.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Suppression - ChargeDonnees, pas de classe trouvée")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -128,6 +131,7 @@ Public Class Supression
             End With
             If dr.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Suppression - ChargeDonnees, pas de groupe trouvé")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -139,6 +143,7 @@ Public Class Supression
             sSQL = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & " Suppression - Error- ChargeDonnees")
+            SGBD.Deconnexion(cn)
         End Try
 
     End Sub
@@ -148,7 +153,7 @@ Public Class Supression
     ''' logged and are not shown to the user.
     ''' </summary>
     Private Sub Suppression(ByVal sSQL As String)
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand
         Dim sActionSQL As String = Nothing
 
@@ -167,6 +172,7 @@ Public Class Supression
             sSQL = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & " Suppression - Error- Suppression")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
 
@@ -192,7 +198,7 @@ Public Class Supression
     End Sub
 
     Private Sub SupprimeClasse()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand
         Dim sSQL As String = Nothing
         Dim sActionSQL As String = Nothing
@@ -205,7 +211,7 @@ Public Class Supression
             ' The pupil notebooks are deleted before the Eleve rows because their subquery finds
             ' ID_Eleve through Eleve; once those pupils are gone, it matches nothing and the
             ' notebooks would stay.
-            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where Classe like ?);"
+            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where Classe = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -220,7 +226,7 @@ Public Class Supression
 
             ' The class is matched by the same text as in the previous statement, so the same
             ' pupils are selected here until Eleve is deleted.
-            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where Classe like ?);"
+            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where Classe = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -233,7 +239,7 @@ Public Class Supression
 
             ' The filter is on the class name only, with no school condition, so a class name used
             ' in several schools removes the pupils of all of them.
-            sSQL = "Delete * from Eleve where Classe like ?;"
+            sSQL = "Delete * from Eleve where Classe = ?;"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -245,7 +251,7 @@ Public Class Supression
 
             ' Atelier is filtered directly on Classe and not through Eleve, so its position after
             ' the Eleve delete does not change what it matches.
-            sSQL = "Delete * from Atelier where Classe like ?;"
+            sSQL = "Delete * from Atelier where Classe = ?;"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -263,6 +269,7 @@ Public Class Supression
             ' delete and expects a result.
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, ex.Message & " Suppression - Error- Suppression Classe")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
 
@@ -282,7 +289,7 @@ Public Class Supression
     End Sub
 
     Private Sub SupprimeEleve()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand
         Dim sSQL As String = Nothing
         Dim sActionSQL As String = Nothing
@@ -293,7 +300,7 @@ Public Class Supression
             SGBD.Connection(cn)
 
 
-            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where NomPrenom like ?);"
+            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where NomPrenom = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -303,7 +310,7 @@ Public Class Supression
                 .ExecuteNonQuery()
             End With
 
-            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where NomPrenom like ?);"
+            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where NomPrenom = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -316,7 +323,7 @@ Public Class Supression
 
             ' Every pupil whose NomPrenom matches is deleted, so two pupils with the same name are
             ' both removed.
-            sSQL = "Delete * from Eleve where NomPrenom like ?;"
+            sSQL = "Delete * from Eleve where NomPrenom = ?;"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -332,6 +339,7 @@ Public Class Supression
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, ex.Message & " Suppression - Error- Suppression Elève")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
 
@@ -351,7 +359,7 @@ Public Class Supression
     End Sub
 
     Private Sub SupprimeEcole()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand
         Dim sSQL As String = Nothing
         Dim sActionSQL As String = Nothing
@@ -364,7 +372,7 @@ Public Class Supression
 
             ' Notebooks are reached through two levels, from school name to ID_Ecole and then to
             ' ID_Eleve.
-            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where Ecole in (select ID_Ecole from Ecole where E_Nom like ?));"
+            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where Ecole in (select ID_Ecole from Ecole where E_Nom = ?));"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -374,7 +382,7 @@ Public Class Supression
                 .ExecuteNonQuery()
             End With
 
-            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where Ecole in (select ID_Ecole from Ecole where E_Nom like ?));"
+            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where Ecole in (select ID_Ecole from Ecole where E_Nom = ?));"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -387,7 +395,7 @@ Public Class Supression
             ' Eleve and Atelier rows are found through the Ecole name, so the Ecole row itself is
             ' deleted last; removing it earlier would leave the subqueries with no ID_Ecole to
             ' match.
-            sSQL = "Delete * from Eleve where Ecole in (select ID_Ecole from Ecole where E_Nom like ?);"
+            sSQL = "Delete * from Eleve where Ecole in (select ID_Ecole from Ecole where E_Nom = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -400,7 +408,7 @@ Public Class Supression
 
             ' Atelier is matched by ID_Ecole, so workshops of this school are removed even when no
             ' pupil is linked to them.
-            sSQL = "Delete * from Atelier where ID_Ecole in (select ID_Ecole from Ecole where E_Nom like ?);"
+            sSQL = "Delete * from Atelier where ID_Ecole in (select ID_Ecole from Ecole where E_Nom = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -410,7 +418,7 @@ Public Class Supression
                 .ExecuteNonQuery()
             End With
 
-            sSQL = "Delete * from Ecole where  E_Nom like ?;"
+            sSQL = "Delete * from Ecole where  E_Nom = ?;"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -428,6 +436,7 @@ Public Class Supression
             ' sSQL is assigned just before each statement runs, so the log shows the statement
             ' that failed.
             LG.EcrireLog(fFicLog, ex.Message & " Suppression - Error- Suppression Ecole - " & sSQL)
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
 
@@ -447,7 +456,7 @@ Public Class Supression
     End Sub
 
     Private Sub SupprimeGroupe()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand
         Dim sSQL As String = Nothing
         Dim sActionSQL As String = Nothing
@@ -458,7 +467,7 @@ Public Class Supression
             SGBD.Connection(cn)
             ' A group name shared across classes or schools selects every pupil of that group,
             ' wherever the pupil is.
-            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where Groupe like ?);"
+            sSQL = "Delete * from CarnetSuivi where ID_Eleve in (select ID_Eleve from Eleve where Groupe = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -468,7 +477,7 @@ Public Class Supression
                 .ExecuteNonQuery()
             End With
 
-            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where Groupe like ?);"
+            sSQL = "Delete * from CarnetAtelier where ID_Eleve in (select ID_Eleve from Eleve where Groupe = ?);"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -478,7 +487,7 @@ Public Class Supression
                 .ExecuteNonQuery()
             End With
 
-            sSQL = "Delete * from Eleve where Groupe like ?;"
+            sSQL = "Delete * from Eleve where Groupe = ?;"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -490,7 +499,7 @@ Public Class Supression
 
             ' Group workshops are removed after the pupils. This filter does not depend on Eleve,
             ' so the order does not matter here.
-            sSQL = "Delete * from Atelier where Groupe like ?;"
+            sSQL = "Delete * from Atelier where Groupe = ?;"
             With cm
                 .Connection = cn
                 .CommandType = CommandType.Text
@@ -506,6 +515,7 @@ Public Class Supression
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, ex.Message & " Suppression - Error- Suppression Groupe")
+            SGBD.Deconnexion(cn)
         End Try
 
     End Sub

@@ -195,6 +195,8 @@ Public Class Tracabilite
                 dr = .ExecuteReader()
             End With
             type = dr.GetFieldType(0).ToString()
+            dr.Close()
+            SGBD.Deconnexion(cn)
             requete1 = Me.ComboBox3.Text
 
             If type = "System.Int32" Then
@@ -477,13 +479,14 @@ Public Class Tracabilite
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             SGBD.Deconnexion(cn)
+            MessageBox.Show(ex.Message, "Tracabilite", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, "Tracabilite - Lance la recherche - " + ex.Message)
         End Try
 
     End Sub
 
     Private Sub ChargeListeResu()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cm As New OleDbCommand()
         Dim dr As OleDbDataReader
         Dim req As String = Nothing
@@ -525,8 +528,10 @@ Public Class Tracabilite
                     Me.ComboBox5.Items.Add(dr.Item(Me.ComboBox3.Text))
                 End If
             End While
+            dr.Close()
             SGBD.Deconnexion(cn)
         Catch ex As Exception
+            SGBD.Deconnexion(cn)
             LG.EcrireLog(fFicLog, "Tracabilite - Charge Liste Resu - " + ex.Message)
         End Try
     End Sub

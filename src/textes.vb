@@ -124,11 +124,10 @@ Public Class textes
         Dim numero As Integer
         NumFic = FreeFile()
         numero = 1
-        FileOpen(NumFic, nom, OpenMode.Append)
+        FileOpen(NumFic, nom, OpenMode.Input)
         While Not EOF(NumFic)
-            Do While ligne <> LineInput(NumFic)
-                numero += 1
-            Loop
+            If ligne = LineInput(NumFic) Then Exit While
+            numero += 1
         End While
         FileClose(NumFic)
         TrouveNumLigne = numero
@@ -305,9 +304,9 @@ Erreur:
                     motok = LineInput(NumFic)
                     temp = motok.Split(delimiteurs)
 
-                    ' Every line must have more than place fields, or indexing throws. The loop
-                    ' keeps reading after a match, so the last matching line wins.
-                    If temp(place) = mot Then
+                    ' A line with place fields or fewer is skipped. The loop keeps reading after a
+                    ' match, so the last matching line wins.
+                    If temp.Length > place AndAlso temp(place) = mot Then
                         ligne = motok
                     End If
                 End While
@@ -530,6 +529,8 @@ Erreur:
         Dim graph As Graphics = Graphics.FromImage(new_bmp)
 
         graph.DrawImage(bmp, 0, 0, new_bmp.Width + 1, new_bmp.Height + 1)
+        graph.Dispose()
+        bmp.Dispose()
         picbox.Image = new_bmp
 
         picbox.Image.Save(imgPathDest)

@@ -61,6 +61,10 @@ Public Class OutilsTests
                       Assert.Equal(0L, Valeur("SELECT (SELECT COUNT(*) FROM Eleve) + (SELECT COUNT(*) FROM CarnetSuivi) + (SELECT COUNT(*) FROM CarnetAtelier) + (SELECT COUNT(*) FROM Atelier)"))
                       Assert.Equal({"Les Tilleuls"}, s.ComboBox4.Items.Cast(Of String)())
                       Assert.Equal(8, d.Messages.Count)
+                      Execute("INSERT INTO Eleve (Ecole, Classe, Groupe, Nom, Prenom, Sexe, NomPrenom) VALUES (1, 'CM1_2', 'A', 'Petit', 'Luc', 'M', 'Petit Luc'), (1, 'CM1-2', 'A', 'Blanc', 'Eva', 'F', 'Blanc Eva');")
+                      s.ComboBox1.Text = "CM1_2"
+                      Appelle(s, "Button1_Click")
+                      Assert.Equal("Blanc Eva", Colonne("SELECT NomPrenom FROM Eleve"))
                       s.Close()
                   End Using
               End Sub)
@@ -80,6 +84,16 @@ Public Class OutilsTests
                   Assert.Equal({"2 = Lecture - Sons - Identifier - Reconnaître", "1 = Nombres - Calcul - Ajouter - Additionner"}, s.ListBox1.Items.Cast(Of String)())
                   Assert.Equal({"2 = Atelier sons", "1 = Jeu"}, s.ListBox2.Items.Cast(Of String)())
                   Assert.Equal({"2 = Lecture - Sons - Identifier - Reconnaître", "1 = Nombres - Calcul - Ajouter - Additionner"}, s.ListBox3.Items.Cast(Of String)())
+                  s.Close()
+                  ' No notebook entry nor workshop pass yet, and a key without "=" in the ini file.
+                  Execute("DELETE FROM CarnetSuivi; DELETE FROM CarnetAtelier;")
+                  File.WriteAllText("C:/Casoar/Casoar.ini", File.ReadAllText("C:/Casoar/Casoar.ini").Replace("[BASE]", "[BASE]" & vbLf & "MotDePasse"))
+                  s = New Stat()
+                  s.Show()
+                  Assert.Equal({"1", "2"}, {s.Label2.Text, s.Label14.Text})
+                  Assert.Empty(s.ListBox1.Items)
+                  Assert.Empty(s.ListBox2.Items)
+                  Assert.Equal(2, s.ListBox3.Items.Count)
                   s.Close()
               End Sub)
     End Sub

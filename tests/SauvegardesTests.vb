@@ -51,7 +51,7 @@ Public Class SauvegardesTests
                                     "Pourriez-vous m'indiquer à quelle heure je dois prévoir les sauvegardes automatiques ?",
                                     "Fichier bat créer", "Sauvegarde automatique enregistrée"}, d.Messages)
                       Assert.Equal("xcopy ""C:\Casoar\*""  ""C:\Sauvegarde\Casoar"" /E/I/D/K/Y", File.ReadAllLines("C:/Casoar/Casoar.bat")(0))
-                      Assert.Equal("SCHTASKS /Create /SC DAILY /ST 20:30 /TN Casaor /TR C:\Casoar\Casoar.bat", File.ReadAllLines("C:/Casoar/TPCasoar.bat")(0))
+                      Assert.Equal("SCHTASKS /Create /SC DAILY /ST 20:30 /TN Casaor /TR C:\Casoar\Casoar.bat /F", File.ReadAllLines("C:/Casoar/TPCasoar.bat")(0))
                       Assert.Equal("C:\Casoar\TPCasoar.bat", Ouvreur.Ouvert())
                       Dim relue As New Sauvegardes()
                       relue.Show()
