@@ -53,7 +53,7 @@ Public Class Atelier
     ''' loading at that row, and nodes already added stay in the tree.
     ''' </summary>
     Private Sub ChargeArbreBase()		'charge les domaines, sous-domaines et objectifs dans le treeview
-        Dim cBase As OleDbConnection
+        Dim cBase As OleDbConnection = Nothing
         Dim cCommande As New OleDb.OleDbCommand
         Dim lecteur As OleDb.OleDbDataReader
         Dim i As Integer
@@ -205,6 +205,8 @@ Public Class Atelier
         Catch ex As Exception
             Cursor = Cursors.Default
             LG.EcrireLog(fFicLog, ex.Message & "Atelier - ChargeArbreBase, pas de d'Attendu trouvé")
+            SGBD.Deconnexion(cBase)
+            MessageBox.Show(ex.Message, "Atelier", MessageBoxButtons.OK)
         End Try
     End Sub
 

@@ -63,7 +63,7 @@ Public Class Cahier
     End Sub
 
     Private Sub ChargeArbreBase()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cmd As New OleDbCommand
         Dim rs As OleDbDataReader
         Dim indexDomaine As Integer
@@ -126,6 +126,7 @@ Public Class Cahier
             If rs.HasRows = False Then
                 LG.EcrireLog(fFicLog, "Cahier - ChargeArbreBase, pas de d'Attendu trouvé")
                 Me.Cursor = Cursors.Default
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             Do While rs.Read()
@@ -257,6 +258,8 @@ Public Class Cahier
             ' The cursor is restored on the error path too, so a failed load does not leave the
             ' wait cursor showing.
             Me.Cursor = Cursors.Default
+            SGBD.Deconnexion(cn)
+            MessageBox.Show(ex.Message, "Cahier", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, ex.Message + "Cahier - ChargeArbreBase,Erreur i=" + y.ToString + " j=" + z.ToString + " k=" + x.ToString + " iIndexDomaine=" + indexDomaine.ToString + " iIndexSousDomaine=" + indexSousDomaine.ToString + " iIndexObjectif=" + indexObjectif.ToString)
 
         End Try

@@ -62,7 +62,7 @@ Public Class CahierAtelier
         Dim x As New OleDbCommand
         Dim sSQL As String = Nothing
         Dim dread As OleDbDataReader
-        Dim connect As OleDbConnection
+        Dim connect As OleDbConnection = Nothing
 
         Try
             CheckedListBox1.Items.Clear()
@@ -108,6 +108,7 @@ Public Class CahierAtelier
             SGBD.Deconnexion(connect)
             sSQL = Nothing
         Catch ex As Exception
+            SGBD.Deconnexion(connect)
             MessageBox.Show(ex.Message, "ErreurChargeEleve2", MessageBoxButtons.OK)
         End Try
     End Sub
@@ -155,7 +156,7 @@ Public Class CahierAtelier
         Dim x As New OleDbCommand
         Dim dread As OleDbDataReader
         Dim sSQL As String = Nothing
-        Dim connect As OleDbConnection
+        Dim connect As OleDbConnection = Nothing
 
 
         Try
@@ -193,6 +194,7 @@ Public Class CahierAtelier
             sSQL = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, "CahierAtelier - ChargeCahier Erreur " & ex.Message)
+            SGBD.Deconnexion(connect)
         End Try
     End Sub
 
@@ -200,7 +202,7 @@ Public Class CahierAtelier
         Dim iEleve As Integer
         Dim x As New OleDbCommand
         Dim dread As OleDbDataReader
-        Dim connect As OleDbConnection
+        Dim connect As OleDbConnection = Nothing
         Dim sSQL As String = Nothing
         Dim sSQL2 As String = Nothing
         Dim CIndex As Long = 0
@@ -311,6 +313,9 @@ Public Class CahierAtelier
             sSQL = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & "CahierAtelier2 - bouton enregistrer")
+            SGBD.Deconnexion(connect)
+            MessageBox.Show(ex.Message, "Enregistrement", MessageBoxButtons.OK)
+            Throw
         End Try
     End Sub
 
@@ -364,10 +369,14 @@ Public Class CahierAtelier
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
-        AjoutCahierAtelier2()
-        MessageBox.Show("Enregistrement effectué", "", MessageBoxButtons.OK)
-        init()
-        Charge2()
+        Try
+            AjoutCahierAtelier2()
+            MessageBox.Show("Enregistrement effectué", "", MessageBoxButtons.OK)
+            init()
+            Charge2()
+        Catch ex As Exception
+            LG.EcrireLog(fFicLog, ex.Message & " CahierAtelier - bouton enregistrer")
+        End Try
     End Sub
 
     Private Sub CheckedListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CheckedListBox1.SelectedIndexChanged

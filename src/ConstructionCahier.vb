@@ -135,7 +135,7 @@ Public Class ConstructionCahier
         End Try
     End Sub
     Private Sub ChargeEcole()
-        Dim OleConnect As OleDbConnection
+        Dim OleConnect As OleDbConnection = Nothing
         Dim OleCmd As New OleDbCommand
         Dim OleReader As OleDbDataReader
         Dim Ssql As String = Nothing
@@ -177,6 +177,7 @@ Public Class ConstructionCahier
             Ssql = Nothing
         Catch ex As Exception
             Journal.EcrireLog(fFicLog, ex.Message + " - ChargeEcole, pas de données")
+            SGBD.Deconnexion(OleConnect)
         End Try
     End Sub
     Private Sub ChargeClasse()
@@ -445,6 +446,7 @@ Public Class ConstructionCahier
                 Loop
             End If
             Journal.EcrireLog(fFicLog, "ChargeDomaineEleve, le tableau tTabDomaine contient  :" + tTabDomaine.Count.ToString)
+            OleReader.Close()
             SGBD.Deconnexion(OleConnect)
             sSQL = Nothing
         Catch ex As Exception

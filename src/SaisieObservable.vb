@@ -382,6 +382,7 @@ Public Class SaisieObservable
             End With
             If MyReader.HasRows = 0 Then
                 Journal.EcrireLog(fFicLog, "SaisieObservable - ChargeObservable, pas de d'Attendu trouvé")
+                SGBD.Deconnexion(Conn)
                 Exit Sub
             Else
                 While MyReader.Read
@@ -439,7 +440,7 @@ Public Class SaisieObservable
     End Sub
 
     Private Sub AjoutAuCahier()
-        Dim Conn As OleDbConnection
+        Dim Conn As OleDbConnection = Nothing
         Dim Commm As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim IDEleve As String
@@ -524,7 +525,9 @@ Public Class SaisieObservable
 
         Catch ex As Exception
             Journal.EcrireLog(fFicLog, ex.Message & " SaisieObservable - AjoutAuCahier, pas de données")
-
+            SGBD.Deconnexion(Conn)
+            MessageBox.Show(ex.Message, "Enregistrement", MessageBoxButtons.OK)
+            Throw
         End Try
     End Sub
 
@@ -798,7 +801,7 @@ Public Class SaisieObservable
                                 texte = texte + "Pas ok  "
                                 texte = texte & MyReader.Item("Commentaire") & "  "
                             Else
-                                texte = Nothing
+                                texte = texte + "Pas ok  "
                             End If
                         End If
                     End If

@@ -130,12 +130,13 @@ Public Class AtelierTests
                       s.ComboBox1.SelectedIndex = 0
                       s.ComboBox2.SelectedIndex = 0
                       s.ComboBox3.SelectedIndex = 0
+                      Execute("INSERT INTO CarnetAtelier (ID_Atelier, DatePassage, ID_Eleve, Reussi, Commentaire) VALUES (1, '2026-01-05 00:00:00', 1, 0, NULL)")
                       bulle = CStr(Appelle(s, "ChargeAtelier", 1, "Martin Léa"))
                       s.Close()
                   End Using
               End Sub)
-        Assert.Equal({"1|1|True", "1|2|True", "2|1|True", "2|2|True"},
-                     Lignes("SELECT ID_Atelier, ID_Eleve, Reussi FROM CarnetAtelier ORDER BY ID_Atelier, ID_Eleve").Select(Function(l) String.Join("|", l)))
-        Assert.Equal(Date.Today & "  Atelier sons  OK  bien  " & vbCr, bulle)
+        Assert.Equal({"1|1|False", "1|1|True", "1|2|True", "2|1|True", "2|2|True"},
+                     Lignes("SELECT ID_Atelier, ID_Eleve, Reussi FROM CarnetAtelier ORDER BY ID_Atelier, ID_Eleve, Reussi").Select(Function(l) String.Join("|", l)))
+        Assert.Equal(Date.Today & "  Atelier sons  OK  bien  " & vbCr & New Date(2026, 1, 5) & "  Atelier sons  Pas ok  " & vbCr, bulle)
     End Sub
 End Class
