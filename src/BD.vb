@@ -16,9 +16,13 @@ Public Class BD
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A connection that was never built (Nothing) is left alone, so a Catch may call this
+    ''' whatever step failed.
+    ''' </summary>
     Public Sub Deconnexion(ByVal base As OleDbConnection)
         Try
-            base.Close()
+            If base IsNot Nothing Then base.Close()
         Catch E As Exception
             MessageBox.Show(E.Message, "DeconnexionBase", MessageBoxButtons.OK)
         End Try

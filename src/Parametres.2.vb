@@ -119,6 +119,7 @@ Fin:
 
             If dr.HasRows = 0 Then
                 LG.EcrireLog(fFicLog, "Parametres - ChargeObjectifs, pas de d'objectif trouvé")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -195,6 +196,7 @@ Fin:
             End With
             If dr.HasRows = 0 Then
                 LG.EcrireLog(fFicLog, "Parametres - ChargeAttendu, pas de d'Attendu trouvé")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -279,6 +281,7 @@ Fin:
             End With
             If dr.HasRows = 0 Then
                 LG.EcrireLog(fFicLog, "Parametres - ChargeObservable, pas de d'Attendu trouvé")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             While dr.Read()
@@ -347,7 +350,7 @@ Fin:
     ''' skill are required; the sub-domain may be empty.
     ''' </summary>
     Private Sub ChargeBoservable()
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim cmd As New OleDbCommand()
         Dim dr As OleDbDataReader
         Dim Select_Chaine As String = Nothing
@@ -406,6 +409,7 @@ Fin:
             End With
             If dr.HasRows = 0 Then
                 LG.EcrireLog(fFicLog, "Parametres - ChoixObservable, pas de d'observable trouvé")
+                SGBD.Deconnexion(cn)
                 Exit Sub
             End If
             ' If several rows match, each one overwrites the fields, so the last row read is what
@@ -413,7 +417,7 @@ Fin:
             While dr.Read()
                 If Not IsDBNull(dr("ImageObs")) Then TextBox2.Text = dr("ImageObs")
                 If Not IsDBNull(dr("Apparence")) Then TextBox15.Text = dr("Apparence")
-                If TextBox2.Text <> Nothing Then PictureBox1.Image = System.Drawing.Image.FromFile(TextBox2.Text)
+                If TextBox2.Text <> Nothing AndAlso IO.File.Exists(TextBox2.Text) Then PictureBox1.Image = System.Drawing.Image.FromFile(TextBox2.Text)
                 ' Label28 holds the item's ID and Label27 is shown only while an ID is loaded.
                 ' Every loader above clears the two together.
                 Label28.Text = dr("ID_Observable")
@@ -425,6 +429,7 @@ Fin:
             sql = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & " Parametres - ChoixObservable, Erreur")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
 

@@ -76,7 +76,7 @@ suiv:
     End Sub
     Private Sub ChargeUnEleve(ByVal NP As String)
         Dim cmd As New OleDbCommand
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim dr As OleDbDataReader
         Dim requete As String = Nothing
         Dim reponse As String = Nothing
@@ -109,9 +109,8 @@ suiv:
                         If Not IsDBNull(dr("NomPrenom")) Then
                             TextBox4.Text = dr("Nom")
                             TextBox3.Text = dr("Prenom")
-                            ' A null DDN makes CDate throw here. Nom and Prenom are then already
-                            ' filled, but Label29 stays empty, so a save would insert a new pupil.
-                            DateTimePicker1.Value = CDate(dr("DDN"))
+                            ' A null DDN leaves the date shown as it was.
+                            If Not IsDBNull(dr("DDN")) Then DateTimePicker1.Value = CDate(dr("DDN"))
 
                             ' Any Sexe other than "F" selects RadioButton2.
                             If dr("Sexe") = "F" Then
@@ -135,6 +134,7 @@ suiv:
             requete = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & " Parametres - ChargeUnEleve, pas de données")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
@@ -280,7 +280,7 @@ suiv:
         'bouton supprimer Eleve
 
         Dim cmd As New OleDbCommand
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim requete As String = Nothing
         Dim reponse As String = Nothing
         Dim existe As Integer = 0
@@ -360,6 +360,7 @@ suiv:
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Supprimer Eleve", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, ex.Message & " Parametres - Supprimer Eleve")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
     ''' <summary>
@@ -463,7 +464,7 @@ suiv:
     End Sub
     Private Sub ChargeParamEcole()
         Dim cmd As New OleDbCommand
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim dr As OleDbDataReader
         Dim requete As String = Nothing
         Dim reponse As String = Nothing
@@ -533,6 +534,7 @@ suiv:
             requete = Nothing
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & " Parametres - ChargeParamEcole, pas de données")
+            SGBD.Deconnexion(cn)
         End Try
     End Sub
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click

@@ -12,7 +12,7 @@ Partial Public Class Parametres
     Private Sub Button13_Click(sender As System.Object, e As System.EventArgs) Handles Button13.Click
 
         'Crée un objet connection objConnect   
-        Dim objConnect As OleDb.OleDbConnection
+        Dim objConnect As OleDb.OleDbConnection = Nothing
         ' One command object is reused for the single statement of this handler.
         Dim objCommand As New OleDb.OleDbCommand
         Dim szQuery, szQuery2, Szquery3, label, Ecole_nom As String
@@ -96,12 +96,13 @@ Partial Public Class Parametres
         Catch Excep As Exception 'Catches a exception 
             MessageBox.Show(Excep.Message, "Ajouter Ecole", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, Excep.Message + " Parametres - Ajouter Ecole")
+            SGBD.Deconnexion(objConnect)
         End Try
     End Sub
     Private Sub Button12_Click(sender As System.Object, e As System.EventArgs) Handles Button12.Click
 
 
-        Dim objConnect As OleDb.OleDbConnection
+        Dim objConnect As OleDb.OleDbConnection = Nothing
         Dim objCommand As New OleDb.OleDbCommand
         Dim szQueryDelete, szQueryDeleteTempo, szQuery5 As String
         Dim szNom, nom, prenom, adresse, ville, mail, telephone1, telephone2, telephone3, label As String
@@ -124,7 +125,7 @@ Partial Public Class Parametres
             If resultat = Windows.Forms.DialogResult.OK Then
 
                 ' Label31 must hold the school ID. When it is empty or not a number, Integer.Parse
-                ' throws, nothing is deleted, and the error is only logged.
+                ' throws, nothing is deleted, and the error is shown.
                 szQueryDelete = "DELETE FROM Ecole Where ID_Ecole like'" & Integer.Parse(Label31.Text) & "';"
 
                 'Ouvre un connection avec la tonction OuvreBase que j'ai crée dans la classe BD
@@ -155,9 +156,9 @@ Partial Public Class Parametres
             End If
 
         Catch Excep As Exception 'Catches a exception 
-            ' Failures here are only logged, with no message to the user, unlike the save
-            ' handlers.
+            MessageBox.Show(Excep.Message, "Supprimer Ecole", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, Excep.Message + " Parametres - Bouton supprimer une école")
+            SGBD.Deconnexion(objConnect)
         End Try
 
     End Sub
@@ -318,7 +319,7 @@ Partial Public Class Parametres
             SGBD.Connection(objConnect)
             ' Fields are cleared first. If several rows match, each non-null column ends with the
             ' value from the last row that has one.
-            szQuery5 = "SELECT * FROM Document WHERE D_Nom like '" & Replace(ComboBox5.Text, "'", "''") & "';"
+            szQuery5 = "SELECT * FROM Document WHERE D_Nom = '" & Replace(ComboBox5.Text, "'", "''") & "';"
             With objCommand
                 .Connection = objConnect
                 .CommandType = CommandType.Text
@@ -384,7 +385,7 @@ Partial Public Class Parametres
     Private Sub Button18_Click(sender As System.Object, e As System.EventArgs) Handles Button18.Click
 
         'Crée un objet connection objConnect   
-        Dim objConnect As OleDb.OleDbConnection
+        Dim objConnect As OleDb.OleDbConnection = Nothing
         Dim objCommand As New OleDb.OleDbCommand
         Dim objDataReader As OleDb.OleDbDataReader
         Dim szQuery, szQuery2, Szquery3, label, Ecole_nom As String
@@ -457,7 +458,7 @@ EcritBD:
 
             ' The existence check is by name. If several rows match, iddoc keeps the last ID read
             ' and only that row is updated. A null ID_Doc leaves iddoc at 0.
-            szQuery = "SELECT * from Document WHERE D_Nom like '" & document & "';"
+            szQuery = "SELECT * from Document WHERE D_Nom = '" & document & "';"
 
             With objCommand
                 .Connection = objConnect
@@ -514,12 +515,13 @@ EcritBD:
         Catch Excep As Exception 'Catches a exception 
             MessageBox.Show(Excep.Message, "Ajouter Document", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, Excep.Message + " Parametres - Ajouter Document")
+            SGBD.Deconnexion(objConnect)
         End Try
     End Sub
     Private Sub Button17_Click(sender As System.Object, e As System.EventArgs) Handles Button17.Click
 
         'Crée un objet connection objConnect   
-        Dim objConnect As OleDb.OleDbConnection
+        Dim objConnect As OleDb.OleDbConnection = Nothing
         Dim objCommand As New OleDb.OleDbCommand
         Dim szQueryDelete, szQueryDeleteTempo, szQuery5 As String
         Dim szNom, nom, prenom, adresse, ville, mail, telephone1, telephone2, telephone3, label As String
@@ -560,9 +562,9 @@ EcritBD:
                 TextBox14.Text = Nothing
                 LG.EcrireLog(fFicLog, "Textbox14 effacé")
             End If
-            ' Rows are matched on D_Nom, not on ID_Doc, so every row whose name matches is
+            ' Rows are matched on D_Nom, not on ID_Doc, so every row with this name is
             ' removed. Without a picture path only the row is deleted.
-            szQueryDelete = "DELETE FROM Document Where D_Nom like'" & Replace(ComboBox5.Text, "'", "''") & "';"
+            szQueryDelete = "DELETE FROM Document Where D_Nom ='" & Replace(ComboBox5.Text, "'", "''") & "';"
 
             'Ouvre un connection avec la fonction OuvreBase que j'ai crée dans la classe BD
             objConnect = SGBD.OuvreBase(source, provider, MotDePasse)
@@ -584,7 +586,9 @@ EcritBD:
             ChargeDocument()
 
         Catch Excep As Exception 'Catches a exception 
+            MessageBox.Show(Excep.Message, "Supprimer Document", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, Excep.Message + " Parametres - bouton supprimer")
+            SGBD.Deconnexion(objConnect)
         End Try
     End Sub
     Private Sub TextBox14_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox14.TextChanged
@@ -593,6 +597,7 @@ EcritBD:
             ' Runs on every change of TextBox14, including clears. When PictureBox3.Image is
             ' already Nothing the call throws, and the exception is only logged.
             PictureBox3.Image.Dispose()
+            PictureBox3.Image = Nothing
         Catch Excep As Exception 'Catches a exception 
             LG.EcrireLog(fFicLog, Excep.Message + " Parametres - TextBox14_TextChanged")
         End Try

@@ -247,7 +247,7 @@ Partial Public Class Parametres
 
     Private Sub Button1_Click(Sender As Object, e As EventArgs) Handles Button1.Click
 
-        Dim connexion As OleDbConnection
+        Dim connexion As OleDbConnection = Nothing
         Dim cmd As New OleDbCommand
         Dim fait As Long
         Dim nbre As Integer
@@ -356,6 +356,7 @@ Partial Public Class Parametres
         Catch erreur As Exception
             MessageBox.Show(erreur.Message, "Ajouter Observable", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, erreur.Message + " Parametres- Ajouter Observable")
+            SGBD.Deconnexion(connexion)
         End Try
 
     End Sub
@@ -400,7 +401,7 @@ Partial Public Class Parametres
             If Not ComboBox7.Text = Nothing Then
                 chaine = "SELECT * from observable WHERE Domaine like '" + sql2 + "' AND SousDomaine like '" + sql3 + "' and objectif like '" + sql4 + "' and Attendu like '" + sql5 + "' and Titre like '" + sql6 + "';"
             Else
-                chaine = "SELECT * from observable WHERE Domaine like '" + sql2 + "' AND SousDomaine is NULL and objectif like '" + sql4 + "' and Attendu like '" + sql5 + "' and Titre like '" + sql6 + "';"
+                chaine = "SELECT * from observable WHERE Domaine like '" + sql2 + "' AND SousDomaine = '' and objectif like '" + sql4 + "' and Attendu like '" + sql5 + "' and Titre like '" + sql6 + "';"
             End If
             With cmd
                 .Connection = connexion
@@ -413,6 +414,7 @@ Partial Public Class Parametres
             ' wrote.
             If dr.HasRows = 0 Then
                 LG.EcrireLog(fFicLog, "Parametres - AjouteImage, pas de d'observable trouvé")
+                SGBD.Deconnexion(connexion)
                 Return
             Else
                 ' Every matching row is visited. n ends as the id of the last one with a non-null
@@ -466,7 +468,7 @@ Partial Public Class Parametres
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
-        Dim connexion As OleDbConnection
+        Dim connexion As OleDbConnection = Nothing
         Dim cmd As New OleDbCommand
         Dim occ As Integer
         Dim sql As String = Nothing
@@ -588,6 +590,7 @@ Partial Public Class Parametres
         Catch erreur As Exception
             MessageBox.Show(erreur.Message, "Supprimer Observable", MessageBoxButtons.OK)
             LG.EcrireLog(fFicLog, erreur.Message + " Parametres - Supprimer Observable")
+            SGBD.Deconnexion(connexion)
         End Try
 
     End Sub

@@ -46,6 +46,13 @@ Public Class ParametresTests
                       Assert.Equal(0L, Valeur("SELECT COUNT(*) FROM Observable"))
                       Assert.Equal(0L, Valeur("SELECT COUNT(*) FROM CarnetSuivi"))
                       Assert.False(File.Exists("C:/Casoar/Images/1.png"))
+
+                      p.ComboBox7.Text = ""
+                      p.TextBox1.Text = "Le son o"
+                      p.TextBox15.Text = "lit o"
+                      p.TextBox2.Text = source
+                      Appelle(p, "Button1_Click")
+                      Assert.Equal("C:\Casoar\Images\" & Valeur("SELECT ID_Observable FROM Observable") & ".png", Valeur("SELECT ImageObs FROM Observable"))
                       p.Close()
                   End Using
               End Sub)
