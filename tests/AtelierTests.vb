@@ -123,11 +123,7 @@ Public Class AtelierTests
                       c.Close()
                       Assert.Equal(2, d.Messages.Count)
 
-                      Formes.Forms.Cahier.Arbre = "Lecture\Sons\Identifier\Reconnaître"
-                      Dim s As SaisieObservable = Formes.Forms.SaisieObservable
-                      s.Show()
-                      s.ComboBox4.SelectedIndex = 0
-                      s.ComboBox1.SelectedIndex = 0
+                      Dim s As SaisieObservable = SaisieObservableTests.Saisie()
                       s.ComboBox2.SelectedIndex = 0
                       s.ComboBox3.SelectedIndex = 0
                       Execute("INSERT INTO CarnetAtelier (ID_Atelier, DatePassage, ID_Eleve, Reussi, Commentaire) VALUES (1, '2026-01-05 00:00:00', 1, 0, NULL)")

@@ -4,7 +4,7 @@ Imports Formes = Casoar.My.MyProject
 Public Class SaisieObservableTests
     Inherits Banc
 
-    Private Shared Function Saisie() As SaisieObservable
+    Friend Shared Function Saisie() As SaisieObservable
         Formes.Forms.Cahier.Arbre = "Lecture\Sons\Identifier\Reconnaître"
         Dim s As SaisieObservable = Formes.Forms.SaisieObservable
         s.Show()
