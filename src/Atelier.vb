@@ -64,7 +64,7 @@ Public Class Atelier
         Dim n As Integer
         Dim Sql As String = Nothing
         Dim SqlDomaine As String = Nothing
-        Dim slqSousDomaine As String = Nothing
+        Dim SqlSousDomaine As String = Nothing
         Dim sqlObjectif As String = Nothing
         Dim SqlAttendu As String = Nothing
         Dim IndexDomaine As String = Nothing

@@ -23,7 +23,7 @@ Public Class CahierAtelier
 
     Private Sub CahierAtelier_Load(sender As Object, e As EventArgs) Handles Me.Load
         init()
-        Charge2()
+        ChargeEleves()
         ChargeToolTip()
     End Sub
 
@@ -56,10 +56,10 @@ Public Class CahierAtelier
         RepImage = INI.ChargeOption(fFicIni, "[COM]", "RepertoireImage")
     End Sub
 
-    Private Sub Charge2()
+    Private Sub ChargeEleves()
         Dim iStock As Integer = 0
         Dim IDEleve As Integer = 0
-        Dim x As New OleDbCommand
+        Dim cmd As New OleDbCommand
         Dim sSQL As String = Nothing
         Dim dread As OleDbDataReader
         Dim connect As OleDbConnection = Nothing
@@ -78,7 +78,7 @@ Public Class CahierAtelier
                     sSQL = "SELECT * from CarnetAtelier where ID_Atelier=" & ListAtelier(0) & " AND ID_Eleve=" & IDEleve & ";"
                 End If
                 LG.EcrireLog(fFicLog, "ChargeCahier2, sSQL=" & sSQL)
-                With x
+                With cmd
                     .Connection = connect
                     .CommandType = CommandType.Text
                     .CommandText = sSQL
@@ -136,7 +136,7 @@ Public Class CahierAtelier
         End Try
     End Sub
 
-    Private Function ChercheEleve2(NomEleve As String) As String
+    Private Function ChercheIdParNom(NomEleve As String) As String
         Dim iStock As Integer = 0
 
         Try
@@ -153,7 +153,7 @@ Public Class CahierAtelier
     End Function
 
     Private Sub ChargeCahier()
-        Dim x As New OleDbCommand
+        Dim cmd As New OleDbCommand
         Dim dread As OleDbDataReader
         Dim sSQL As String = Nothing
         Dim connect As OleDbConnection = Nothing
@@ -170,7 +170,7 @@ Public Class CahierAtelier
             End If
 
             LG.EcrireLog(fFicLog, "ChargeCahier, sSQL=" & sSQL)
-            With x
+            With cmd
                 .Connection = connect
                 .CommandType = CommandType.Text
                 .CommandText = sSQL
@@ -198,9 +198,9 @@ Public Class CahierAtelier
         End Try
     End Sub
 
-    Private Sub AjoutCahierAtelier2()
+    Private Sub AjoutCahierAtelier()
         Dim iEleve As Integer
-        Dim x As New OleDbCommand
+        Dim cmd As New OleDbCommand
         Dim dread As OleDbDataReader
         Dim connect As OleDbConnection = Nothing
         Dim sSQL As String = Nothing
@@ -236,7 +236,7 @@ Public Class CahierAtelier
                 If iTous = 0 Then
                     sSQL = "SELECT ID_CarnetA from CarnetAtelier where ID_Atelier=" & IDAtelier & " AND ID_Eleve=" & iEleve & ";"
                     LG.EcrireLog(fFicLog, sSQL & "sSQL1")
-                    With x
+                    With cmd
                         .Connection = connect
                         .CommandType = CommandType.Text
                         .CommandText = sSQL
@@ -260,7 +260,7 @@ Public Class CahierAtelier
                         sSQL = "UPDATE CarnetAtelier SET ID_Atelier=" & IDAtelier & ",DatePassage='" & DateTimePicker1.Value & "', ID_Eleve=" & iEleve & ",Reussi=" & sCoche & ",Commentaire='" & Commentaire & "' WHERE ID_CarnetA=" & IDCahier & " AND Reussi NOT like " & sCoche & ";"
                     End If
                     LG.EcrireLog(fFicLog, "CahierAtelier2 - AjoutCahierAtelier2 -" & sSQL)
-                    With x
+                    With cmd
                         .Connection = connect
                         .CommandType = CommandType.Text
                         .CommandText = sSQL
@@ -273,7 +273,7 @@ Public Class CahierAtelier
                     For indice2 = 0 To ListAtelier.Count - 3
                         sSQL = "SELECT ID_CarnetA from CarnetAtelier where ID_Atelier=" & ListAtelier(indice2) & " AND ID_Eleve=" & iEleve & ";"
                         LG.EcrireLog(fFicLog, sSQL & "sSQL1")
-                        With x
+                        With cmd
                             .Connection = connect
                             .CommandType = CommandType.Text
                             .CommandText = sSQL
@@ -298,7 +298,7 @@ Public Class CahierAtelier
                         End If
 
                         LG.EcrireLog(fFicLog, "CahierAtelier2 - AjoutCahierAtelier2 -Liste" & indice2 & "-" & sSQL)
-                        With x
+                        With cmd
                             .Connection = connect
                             .CommandType = CommandType.Text
                             .CommandText = sSQL
@@ -325,7 +325,7 @@ Public Class CahierAtelier
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         init()
-        Charge2()
+        ChargeEleves()
     End Sub
 
     Private Function CompteurTab(sTab() As String) As Integer
@@ -370,10 +370,10 @@ Public Class CahierAtelier
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         Try
-            AjoutCahierAtelier2()
+            AjoutCahierAtelier()
             MessageBox.Show("Enregistrement effectué", "", MessageBoxButtons.OK)
             init()
-            Charge2()
+            ChargeEleves()
         Catch ex As Exception
             LG.EcrireLog(fFicLog, ex.Message & " CahierAtelier - bouton enregistrer")
         End Try

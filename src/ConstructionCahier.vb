@@ -331,7 +331,7 @@ Public Class ConstructionCahier
     ''' This only warns the user and does not block the selection. VerifChamps repeats the class
     ''' check before any build.
     ''' </summary>
-    Private Sub ComboBox2_textchange(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         If ComboBox1.Text = Nothing Then
             MessageBox.Show("Par pitié, indiquez-moi dans quelle classe je dois aller chercher les élèves !", "Attention", MessageBoxButtons.OK)
         End If

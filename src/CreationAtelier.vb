@@ -73,7 +73,7 @@ Public Class CreationAtelier
     ''' </summary>
     Private Sub ChargeListe(Combo As ComboBox, Ids As List(Of Integer), Sql As String, ParamArray Valeurs() As Object)
         Dim Conn As OleDbConnection
-        Dim Commm As New OleDbCommand()
+        Dim Commande As New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Try
             LG.EcrireLog(fFicLog, "CreationAtelier - ChargeListe " & Combo.Name)
@@ -82,7 +82,7 @@ Public Class CreationAtelier
             If Ids IsNot Nothing Then Ids.Clear()
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = Sql
@@ -110,7 +110,7 @@ Public Class CreationAtelier
     ''' </summary>
     Private Sub ChargeAtelier()
         Dim Conn As OleDbConnection
-        Dim Commm As New OleDbCommand()
+        Dim Commande As New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim i As Integer = 0
         Try
@@ -122,7 +122,7 @@ Public Class CreationAtelier
             ReDim ListeIdAtelier(0)
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = "SELECT ID_Atelier, Nom_A FROM Atelier WHERE ID_Observable IN (SELECT ID_Observable FROM Observable WHERE Domaine like ? AND SousDomaine like ? AND Objectif like ? AND Attendu like ?) AND ID_Ecole=? AND Classe like ? AND Groupe like ? ORDER BY Nom_A;"
@@ -146,7 +146,7 @@ Public Class CreationAtelier
             ListeIdAtelier(ListBox1.Items.Count - 1) = "0"
 
             ReDim tTabEleve(0)
-            With Commm
+            With Commande
                 .Parameters.Clear()
                 .CommandText = "SELECT ID_Eleve, NomPrenom FROM Eleve WHERE Ecole=? AND Classe like ? AND Groupe like ? ORDER BY NomPrenom;"
                 .Parameters.AddWithValue("@Ecole", tIdEcole(ComboBox1.SelectedIndex))
@@ -185,7 +185,7 @@ Public Class CreationAtelier
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' bouton créer
         Dim Conn As OleDbConnection
-        Dim Commm As New OleDbCommand()
+        Dim Commande As New OleDbCommand()
         Try
             LG.EcrireLog(fFicLog, "CreationAtelier - Créer un atelier")
             If TextBox1.Text = Nothing Then
@@ -210,7 +210,7 @@ Public Class CreationAtelier
             End If
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = "INSERT INTO Atelier (Nom_A, ID_Observable, ID_Ecole, Classe, Groupe) VALUES (?, ?, ?, ?, ?);"

@@ -142,10 +142,9 @@ Fin:
     End Sub
 
     ''' <summary>
-    ''' Despite the name, this handles MouseClick. Each click on the box reloads the objectives and
-    ''' clears the choices below it.
+    ''' Each click on the box reloads the objectives and clears the choices below it.
     ''' </summary>
-    Private Sub ComboBox7_TextChanged(sender As Object, e As EventArgs) Handles ComboBox7.MouseClick
+    Private Sub ComboBox7_MouseClick(sender As Object, e As EventArgs) Handles ComboBox7.MouseClick
         ChargeObjectif()
     End Sub
     Private Sub ChargeAttendu()
@@ -222,7 +221,7 @@ Fin:
     ''' <summary>
     ''' Runs on MouseClick, so each click reloads the expected skills.
     ''' </summary>
-    Private Sub ComboBox8_TextChanged(sender As Object, e As EventArgs) Handles ComboBox8.MouseClick
+    Private Sub ComboBox8_MouseClick(sender As Object, e As EventArgs) Handles ComboBox8.MouseClick
         ChargeAttendu()
     End Sub
     Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox9.SelectedIndexChanged
@@ -232,7 +231,7 @@ Fin:
     ''' <summary>
     ''' Runs on MouseClick, so each click reloads the item list.
     ''' </summary>
-    Private Sub ComboBox9_TextChanged(sender As Object, e As EventArgs) Handles ComboBox9.MouseClick
+    Private Sub ComboBox9_MouseClick(sender As Object, e As EventArgs) Handles ComboBox9.MouseClick
         ChargeObservable()
     End Sub
     Private Sub ChargeObservable()
@@ -325,14 +324,14 @@ Fin:
     ''' copied as is. With ID "42" and EX ".jpg", and no folder set, the file is
     ''' C:\Casoar\Images\42.jpg, so EX must carry its own dot.
     ''' </summary>
-    Private Sub EnregistreImage(nom As String, ID As String, EX As String, Rezise As Boolean)
+    Private Sub EnregistreImage(nom As String, ID As String, EX As String, Resize As Boolean)
         Try
             ' The = Nothing test also matches an empty string, so an empty folder setting falls
             ' back to the default folder.
             If RepImage = Nothing Then RepImage = "C:\Casoar\Images"
             ' An empty source path returns at once and leaves the folder untouched.
             If nom = Nothing Then Exit Sub
-            If Rezise = True Then
+            If Resize = True Then
                 TX.resizeImage(nom, PictureBox1, RepImage & "\" & ID & EX)
             Else
                 ' File.Copy without the overwrite flag throws when the target already exists. The
@@ -349,7 +348,7 @@ Fin:
     ''' Loads the details of the item whose title is in TextBox1. Domain, objective and expected
     ''' skill are required; the sub-domain may be empty.
     ''' </summary>
-    Private Sub ChargeBoservable()
+    Private Sub ChoixObservable()
         Dim cn As OleDbConnection = Nothing
         Dim cmd As New OleDbCommand()
         Dim dr As OleDbDataReader

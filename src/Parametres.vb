@@ -236,7 +236,7 @@ Partial Public Class Parametres
                 TextBox1.Text = chaine
                 TextBox15.Text = Nothing
                 TextBox2.Text = Nothing
-                ChargeBoservable()
+                ChoixObservable()
             End If
 
         Catch erreur As Exception
@@ -603,7 +603,7 @@ Partial Public Class Parametres
     ''' <summary>
     ''' Mouse clicks on the combo reload the sub-domains too, not only a change of selection.
     ''' </summary>
-    Private Sub ComboBox6_textChanged(sender As Object, e As EventArgs) Handles ComboBox6.MouseClick
+    Private Sub ComboBox6_MouseClick(sender As Object, e As EventArgs) Handles ComboBox6.MouseClick
         ChargeSousdomaine()
     End Sub
 

@@ -82,7 +82,7 @@ Public Class SaisieObservable
 
     Private Sub ChargeEcole()
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim SQL1 As String = Nothing
         Dim Req As String = Nothing
@@ -95,7 +95,7 @@ Public Class SaisieObservable
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
             SQL1 = "SELECT * from Ecole;"
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = SQL1
@@ -125,7 +125,7 @@ Public Class SaisieObservable
     End Sub
     Private Sub ChargeClasse()
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim SQL1 As String = Nothing
         Dim Req As String = Nothing
@@ -140,7 +140,7 @@ Public Class SaisieObservable
             ' Apostrophes are doubled so a name such as L'Ecole stays inside the SQL literal
             ' ('L''Ecole'). The subquery is compared with =, so it expects one ID_Ecole per E_Nom.
             SQL1 = "SELECT Classe from Eleve Where Ecole=(select ID_Ecole from Ecole where E_Nom='" & Replace(ComboBox4.Text, "'", "''") & "');"
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = SQL1
@@ -173,7 +173,7 @@ Public Class SaisieObservable
 
     Private Sub ChargeGroupe()
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim Classe As String = Nothing
         Dim SQL1 As String = Nothing
@@ -189,7 +189,7 @@ Public Class SaisieObservable
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
             SQL1 = "SELECT Groupe FROM Eleve where Classe like '" & Classe & "' AND Ecole=(select ID_Ecole from Ecole where E_Nom='" & Replace(ComboBox4.Text, "'", "''") & "');"
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = SQL1
@@ -220,7 +220,7 @@ Public Class SaisieObservable
 
     Private Sub ChargeEleve()
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim SQL2 As String = Nothing
         Dim Classe As String = Nothing
@@ -250,7 +250,7 @@ Public Class SaisieObservable
             Else
                 SQL2 = "SELECT * FROM Eleve where Classe like '" & Classe & "' AND Groupe like '" & Replace(ComboBox2.Text, "'", "''") & "' AND Ecole=(select ID_Ecole from Ecole where E_Nom='" & Replace(ComboBox4.Text, "'", "''") & "');"
             End If
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = SQL2
@@ -335,7 +335,7 @@ Public Class SaisieObservable
     Private Sub ChargeObservable()
         Dim cheminCahier As String = Nothing
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim SQL7 As String = Nothing
         Dim Domain As String = Nothing
@@ -374,7 +374,7 @@ Public Class SaisieObservable
             ' Titles come back sorted. A title that appears twice is added only once, keeping the
             ' first ID read.
             SQL7 = "SELECT * from Observable where Domaine like '" & Domain & "' AND SousDomaine like '" & SousDomain & "' AND Objectif like '" & Objectif & "'AND Attendu like '" & Attendu & "' ORDER BY Titre;"
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = SQL7
@@ -441,7 +441,7 @@ Public Class SaisieObservable
 
     Private Sub AjoutAuCahier()
         Dim Conn As OleDbConnection = Nothing
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim IDEleve As String
         Dim cpt As Integer
@@ -471,7 +471,7 @@ Public Class SaisieObservable
             For cpt = 0 To (CheckedListBox1.Items.Count - 1)
                 IDEleve = TrouveIDEleve(CheckedListBox1.Items(cpt).ToString)
                 SQL9 = "SELECT * From CarnetSuivi WHERE ID_Observable =" & Long.Parse(IDObser) & " AND ID_Eleve=" & IDEleve & ";"
-                With Commm
+                With Commande
                     .Connection = Conn
                     .CommandType = CommandType.Text
                     .CommandText = SQL9
@@ -507,7 +507,7 @@ Public Class SaisieObservable
                         SQL9 = "UPDATE CarnetSuivi set DateSaisie='" & Date.Today & "', Valide=FALSE,ID_Observable='" & Long.Parse(IDObser) & "', ID_Eleve='" & IDEleve & "'Where ID_CarnetS=" & IDCarnet & ";"
                     End If
                 End If
-                With Commm
+                With Commande
                     .Connection = Conn
                     .CommandType = CommandType.Text
                     .CommandText = SQL9
@@ -598,7 +598,7 @@ Public Class SaisieObservable
     Private Sub ChargeDonneesCahier()
         Dim cheminCahier As String = Nothing
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim IDEleve As String
         Dim cpt As Integer
@@ -629,7 +629,7 @@ Public Class SaisieObservable
             For cpt = 0 To (CheckedListBox1.Items.Count - 1)
                 IDEleve = TrouveIDEleve(CheckedListBox1.Items(cpt).ToString)
                 SQL9 = "SELECT * From CarnetSuivi WHERE ID_Observable =" & Long.Parse(IDObser) & " AND ID_Eleve=" & IDEleve & ";"
-                With Commm
+                With Commande
                     .Connection = Conn
                     .CommandType = CommandType.Text
                     .CommandText = SQL9
@@ -756,7 +756,7 @@ Public Class SaisieObservable
     ''' </summary>
     Private Function ChargeAtelier(ID_Obs As Integer, NameEleve As String) As String
         Dim Conn As OleDbConnection
-        Dim Commm As OleDbCommand = New OleDbCommand()
+        Dim Commande As OleDbCommand = New OleDbCommand()
         Dim MyReader As OleDbDataReader
         Dim texte As String = Nothing
         Dim SQL8 As String = Nothing
@@ -773,7 +773,7 @@ Public Class SaisieObservable
             Conn = SGBD.OuvreBase(source, provider, MotDePasse)
             SGBD.Connection(Conn)
             SQL8 = "SELECT distinct DatePassage,Nom_A,Reussi,Commentaire From Atelier,CarnetAtelier where Atelier.ID_Observable=" & IDObser & " AND CarnetAtelier.ID_Eleve=" & ID_Eleve & " AND Atelier.ID_Atelier = CarnetAtelier.ID_Atelier ORDER BY DatePassage DESC;"
-            With Commm
+            With Commande
                 .Connection = Conn
                 .CommandType = CommandType.Text
                 .CommandText = SQL8
